@@ -1,0 +1,5 @@
+Imports System.Drawing.Printing
+Partial Public Class frmMain
+	Inherits System.Windows.Forms.Form
+
+End Class

@@ -11,7 +11,7 @@ Partial Public Class frmMain
         Set_SubjectCode()
         ' The install directory may or may not end in a backslash. For example, "C:\Xam" and
         ' "C:\Xam\" both give "C:\Xam\IndexTbl_G.mdb".
-        If Right(strctMySubject.sInitInstallDir, 1) = "\" Then
+        If Strings.Right(strctMySubject.sInitInstallDir, 1) = "\" Then
             pb_sFillName = strctMySubject.sInitInstallDir & "IndexTbl_G.mdb"
         Else
             pb_sFillName = strctMySubject.sInitInstallDir & "\IndexTbl_G.mdb"
@@ -302,7 +302,7 @@ END1:
                 .Filter = "すべてのファイル(*.*)|" & "*.*"
                 'ファイルの種類を表示
                 '初期表示ディレクトリを指定
-                If Right(strctMySubject.sInitInstallDir, 1) = "\" Then
+                If Strings.Right(strctMySubject.sInitInstallDir, 1) = "\" Then
                     .InitialDirectory = strctMySubject.sInitInstallDir & "Utilities"
                 Else
                     .InitialDirectory = strctMySubject.sInitInstallDir & "\Utilities"
@@ -351,7 +351,7 @@ END1:
             Select Case MessageBox.Show("問題のインストールを行うためには一度プログラムを終了します。", "メッセージ", MessageBoxButtons.OKCancel)
                 Case DialogResult.OK
                     Try
-                        If Right(strctMySubject.sInstallDirMain, 1) = "\" Then
+                        If Strings.Right(strctMySubject.sInstallDirMain, 1) = "\" Then
                             strTool = strctMySubject.sInstallDirMain & "XamCopyTool.exe"
                         Else
                             strTool = strctMySubject.sInstallDirMain & "\XamCopyTool.exe"
@@ -467,7 +467,7 @@ END1:
             Select Case MessageBox.Show("Webアップデートを行うため、Xam2004を終了します。", "メッセージ", MessageBoxButtons.OKCancel)
                 Case DialogResult.OK
                     Try
-                        If Right(strctMySubject.sInitInstallDir, 1) = "\" Then
+                        If Strings.Right(strctMySubject.sInitInstallDir, 1) = "\" Then
                             ' The updater's name includes the subject code. For example, code "M"
                             ' gives "WebUpdateM.exe".
                             strTool = strctMySubject.sInitInstallDir & "WebUpdate" & strctMySubject.sSubjectCode & ".exe"
@@ -492,7 +492,7 @@ END1:
         Try
             Dim sMonitor As String
             Try
-                If Right(strctMySubject.sInstallDirMain, 1) = "\" Then
+                If Strings.Right(strctMySubject.sInstallDirMain, 1) = "\" Then
                     sMonitor = strctMySubject.sInstallDirMain & "HtmlFiles\first.htm"
                 Else
                     sMonitor = strctMySubject.sInstallDirMain & "\HtmlFiles\first.htm"
@@ -512,7 +512,7 @@ END1:
         Try
             Dim sMonitor As String
             Try
-                If Right(strctMySubject.sInstallDirMain, 1) = "\" Then
+                If Strings.Right(strctMySubject.sInstallDirMain, 1) = "\" Then
                     sMonitor = strctMySubject.sInstallDirMain & "HtmlFiles\tutorial\index.htm"
                 Else
                     sMonitor = strctMySubject.sInstallDirMain & "\HtmlFiles\tutorial\index.htm"

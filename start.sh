@@ -1,0 +1,8 @@
+#!/bin/bash
+# Starts Xam2004 (Geography) under Mono, as NOTES.md of this machine describes.
+set -euo pipefail
+cd "$(dirname "$0")"
+dotnet build src -nologo -v q >/dev/null
+export LANG=ja_JP.UTF-8 MONO_IOMAP=all
+if [ -z "${DISPLAY:-}" ]; then run=(xvfb-run -a); else run=(); fi
+exec "${run[@]}" mono src/bin/Debug/net48/Xam04GS.exe "$@"

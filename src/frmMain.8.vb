@@ -28,6 +28,9 @@ Partial Public Class frmMain
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim k As Int32
         Dim strHensyu_mode As String
+        ' Mono raises Load before the first Activated: the start-up work of Activated (mutex,
+        ' setup wizard, start-up window) runs here first, once, so that Load sees its settings.
+        frmMain_Activated(sender, e)
         Try
             ' A path that was already set is kept. The database name is derived from the subject
             ' settings only when none exists yet.

@@ -436,6 +436,8 @@ Partial Public Class frmMain
     Private Sub ExecDispPreView()
 
         Dim ds As DataSet = dgResult.DataSource
+        ' Mono raises DataSourceChanged when the grid's handle is created, before any binding.
+        If ds Is Nothing Then Exit Sub
         Dim dt As DataTable = ds.Tables(dgResult.DataMember)
         Try
             Dim iSelectLine, iFileID, iDaimonID, iRowMax, iBunrui2Val As Integer

@@ -290,10 +290,11 @@ Module mdlCommon
                     dtRET.Rows(i)(0) = False
                 Next
                 'データグリッド表示
-                DataGrid.CurrentCell = New DataGridCell(0, 0)
                 ' When no row is found the grid keeps its previous binding, and only the returned
                 ' 0 tells the caller.
                 DataGrid.SetDataBinding(ds, pb_csDT_MainIndex)
+                ' Set after binding: Mono's DataGrid throws on a current cell before its first rows.
+                DataGrid.CurrentCell = New DataGridCell(0, 0)
             End If
 
             '追加2000/11/6

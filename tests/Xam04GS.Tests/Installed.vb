@@ -1,0 +1,36 @@
+'インストールされたサンプル（stubs/install.sh）のデータベースを、プログラムに組み込まれた
+'System.Data.OleDb（Jet の代役）で読む。フレームワークの同名の型と区別するため遅延バインディングで使う
+Public Module Installed
+
+    Private Function JetType(ByVal sName As String) As Type
+        Return GetType(frmMain).Assembly.GetType("System.Data.OleDb." & sName)
+    End Function
+
+    Public Function Connection() As Object
+        Set_SubjectCode()
+        pb_sFillName = strctMySubject.sInitInstallDir & "\IndexTbl_G.mdb"
+        Return Activator.CreateInstance(JetType("OleDbConnection"), "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & pb_sFillName & ";")
+    End Function
+
+    Public Function Query(ByVal sSql As String, ParamArray values() As Object) As DataTable
+        Dim ds As New DataSet
+        Dim da As Object = Activator.CreateInstance(JetType("OleDbDataAdapter"), sSql, Connection())
+        For Each v As Object In values
+            da.SelectCommand.Parameters.AddWithValue("p", v)
+        Next
+        da.Fill(ds, "t")
+        Return ds.Tables("t")
+    End Function
+
+    Public Function Execute(ByVal sSql As String, ParamArray values() As Object) As Integer
+        Dim cn As Object = Connection()
+        cn.Open()
+        Dim cm As Object = Activator.CreateInstance(JetType("OleDbCommand"), sSql, cn)
+        For Each v As Object In values
+            cm.Parameters.AddWithValue("p", v)
+        Next
+        Execute = cm.ExecuteNonQuery()
+        cn.Close()
+    End Function
+
+End Module

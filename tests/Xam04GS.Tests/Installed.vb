@@ -6,6 +6,27 @@ Public Module Installed
         Return GetType(frmMain).Assembly.GetType("System.Data.OleDb." & sName)
     End Function
 
+    '前回の設定（初期設定済み：Word、プレビュー Normal、全年度）を保存して読み直す
+    Public Sub SetUser(Optional ByVal sWpApp As String = "Word")
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\LANRILOR\XAM2004\Geography")
+        key.SetValue("WpApp", sWpApp)
+        key.SetValue("IndexSelect", "Normal")
+        key.SetValue("DefaultTemplate", "B5縦-無地.dot")
+        key.SetValue("TestOutputInfo", "111111")
+        key.Close()
+        Set_SubjectCode()
+    End Sub
+
+    '設定済みのユーザーで、プログラムと同じく frmMain を作って表示する
+    Public Function StartMain() As frmMain
+        SetUser()
+        pb_iSiborikomiSelectNum = -1
+        Dim f As New frmMain
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
     Public Function Connection() As Object
         Set_SubjectCode()
         pb_sFillName = strctMySubject.sInitInstallDir & "\IndexTbl_G.mdb"

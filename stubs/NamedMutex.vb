@@ -1,0 +1,48 @@
+' STAND-IN for the system's named mutex (System.Threading.Mutex with a name), which Mono keeps
+' inside one process: a second copy of the program would not see the first. This class takes its
+' full name and is compiled into the program in its place, with the members that the program
+' calls. The name stands for a lock file in the temporary folder, held with flock() while the
+' mutex is owned; the lock ends with Close or with the process.
+Imports System.Runtime.InteropServices
+
+Namespace Global.System.Threading
+
+    Public Class Mutex
+        Private ReadOnly sPath As String
+        Private fd As Integer = -1
+
+        <DllImport("libc", SetLastError:=True)>
+        Private Shared Function open(ByVal path As String, ByVal flags As Integer, ByVal mode As Integer) As Integer
+        End Function
+        <DllImport("libc")>
+        Private Shared Function flock(ByVal fd As Integer, ByVal operation As Integer) As Integer
+        End Function
+        <DllImport("libc", EntryPoint:="close")>
+        Private Shared Function closefd(ByVal fd As Integer) As Integer
+        End Function
+
+        Public Sub New(ByVal initiallyOwned As Boolean, ByVal name As String)
+            sPath = IO.Path.Combine(IO.Path.GetTempPath(), name & ".mutex")
+        End Sub
+
+        '待たずに所有を試みる（他のプロセスが持っていれば False）
+        Public Function WaitOne(ByVal millisecondsTimeout As Integer, ByVal exitContext As Boolean) As Boolean
+            If fd >= 0 Then Return True
+            Dim f As Integer = open(sPath, &H42, &H1B6)    'O_RDWR | O_CREAT, 0666
+            If f < 0 Then Return False
+            If flock(f, 6) <> 0 Then                        'LOCK_EX | LOCK_NB
+                closefd(f)
+                Return False
+            End If
+            fd = f
+            Return True
+        End Function
+
+        Public Sub Close()
+            If fd < 0 Then Exit Sub
+            closefd(fd)
+            fd = -1
+        End Sub
+    End Class
+
+End Namespace

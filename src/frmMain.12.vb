@@ -11,10 +11,12 @@ Partial Public Class frmMain
         Dim dtResult As DataTable
 
         dsResult = CType(dgResult.DataSource, DataSet)
+        ' Under Mono the window can take mouse moves before Load has bound the grid.
+        If dsResult Is Nothing Then Exit Sub
         dtResult = dsResult.Tables(dgResult.DataMember)
         If CDbl(pv_sDropDownRow) >= 0 And CDbl(pv_sDropDownRow) < dtResult.Rows.Count And pv_bAllowDragDrop Then
-            ' DoDragDrop blocks until the drop ends, so dgWel_DragDrop reads the pv_sWhichFrom
-            ' left by an earlier MouseMove; the assignment below only affects later drops.
+            ' DoDragDrop blocks until the drop ends, so the source is named before it starts.
+            pv_sWhichFrom = "Result"
             dgResult.DoDragDrop(pv_sDropDownRow, DragDropEffects.Copy)
             DirectCast(sender, DataGrid).UnSelect(CInt(pv_sDropDownRow))
             DirectCast(sender, DataGrid).Select(CInt(pv_sDropDownRow))

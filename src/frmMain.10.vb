@@ -27,6 +27,17 @@ Partial Public Class frmMain
             End If
 
 
+            ' From 2004 a file holds one question, from 【問題】 to 【解答】 and its answer to the end,
+            ' as frmMakeTestWiz reads it; before 2004 a file holds an exam, 【１】… and 【解答１】….
+            Dim sDocStart As String = pv_csBookMard_2004(0)
+            Dim sDocEnd As String = pv_csBookMard_2004(1)
+            Dim sAnsStart As String = pv_csBookMard_2004(1)
+            If iYear < 2004 Then
+                sDocStart = pv_csBookMarkDocA(iDaimonID - 1)
+                sDocEnd = pv_csBookMarkDocA(iDaimonID)
+                sAnsStart = pv_csBookMarkAnsA(iDaimonID - 1)
+            End If
+
             If strctMySubject.sInitWpApp.ToLower = "word" Then
                 sWpDir = "\Word\"
                 sMyTemp = ".DOC"
@@ -64,7 +75,7 @@ Partial Public Class frmMain
                         ' Bookmark arrays are indexed from zero, so iDaimonID - 1 marks the start
                         ' of this question and iDaimonID marks the next one. If the start bookmark
                         ' is missing, the opened source is closed and nothing is pasted.
-                        .Selection.Goto(-1, , , pv_csBookMarkDocA(iDaimonID - 1))
+                        .Selection.Goto(-1, , , sDocStart)
                     Catch ex As Exception
                         .ActiveWindow.Close()
                         objWp = Nothing
@@ -77,7 +88,7 @@ Partial Public Class frmMain
                     '----- 設問画像選択 ここから
 
                     Try
-                        .Selection.Goto(-1, , , pv_csBookMarkDocA(iDaimonID))
+                        .Selection.Goto(-1, , , sDocEnd)
                     Catch ex As Exception
                         ' With no next-question bookmark, the first answer bookmark ends the
                         ' range, and Goto(3, 3, 1) (wdGoToLine, wdGoToPrevious) backs up one line.
@@ -113,13 +124,14 @@ Partial Public Class frmMain
 
                     '----- 解答画像選択 ここから
 
-                    .Selection.Goto(-1, , , pv_csBookMarkAnsA(iDaimonID - 1))
+                    .Selection.Goto(-1, , , sAnsStart)
 
                     iImageSelectStart = .Selection.Start
 
                     Try
                         ' The answer range ends at the next answer bookmark, else at the 【解答】
                         ' bookmark, else at the end of the document.
+                        If iYear >= 2004 Then .Selection.EndKey(6) : Exit Try
                         .Selection.Goto(-1, , , pv_csBookMarkAnsA(iDaimonID))
                     Catch ex As Exception
                         Try
@@ -161,7 +173,7 @@ Partial Public Class frmMain
 
 
                     Try
-                        .TaroLibrary.JumpBookmark(pv_csBookMarkDocA(iDaimonID - 1))
+                        .TaroLibrary.JumpBookmark(sDocStart)
                     Catch ex As Exception
                         .TaroLibrary.Quit()
                         objWp = Nothing
@@ -175,7 +187,7 @@ Partial Public Class frmMain
                     '----- 設問画像選択 ここから
 
                     Try
-                        .TaroLibrary.JumpBookmark(pv_csBookMarkDocA(iDaimonID))
+                        .TaroLibrary.JumpBookmark(sDocEnd)
                     Catch ex As Exception
                         .TaroLibrary.JumpBookmark(pv_csBookMarkAnsA(0))
                     End Try
@@ -199,12 +211,13 @@ Partial Public Class frmMain
 
                     '----- 解答画像選択 ここから
 
-                    .TaroLibrary.JumpBookmark(pv_csBookMarkAnsA(iDaimonID - 1))
+                    .TaroLibrary.JumpBookmark(sAnsStart)
 
                     .TaroLibrary.RangeMode = 2 '------ 2:詰め込み
                     .TaroLibrary.RangeStart()
 
                     Try
+                        If iYear >= 2004 Then .TaroLibrary.JumpEnd() : Exit Try
                         .TaroLibrary.JumpBookmark(pv_csBookMarkAnsA(iDaimonID))
                     Catch ex As Exception
                         Try

@@ -42,7 +42,7 @@ Partial Public Class frmMain
         If Dir(sTemplateFile) = "" Then
             MessageBox.Show("指定されたファイルが存在しません" & vbCrLf & "File Name :" & sTemplateFile _
                             , "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-
+            Exit Sub
         End If
 
         Dim iMaxRowNumber As Integer
@@ -73,6 +73,8 @@ Partial Public Class frmMain
 
         ' With no matching files, the word processor is never started.
         If iCntC <= 0 Then Exit Sub
+        ' Dir lists in the file system's order, which is the name order only on Windows.
+        Array.Sort(sArrDataFiles, 0, iCntC)
 
         If strctMySubject.sInitWpApp.ToLower = "word" Then
             objOutputApp = CreateObject("Word.Application")

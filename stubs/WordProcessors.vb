@@ -32,11 +32,11 @@ Namespace WordProcessorStandIns
             Return Text.LastIndexOf(ControlChars.Lf, iPos - 1) + 1
         End Function
 
-        '次の行の先頭（最終行なら改行を加える）
-        Public Function NextLineStart(ByVal iPos As Integer) As Integer
+        '次の行の先頭（最終行なら、bAppend のとき改行を加え、そうでなければ文末）
+        Public Function NextLineStart(ByVal iPos As Integer, Optional ByVal bAppend As Boolean = False) As Integer
             Dim i As Integer = Text.IndexOf(ControlChars.Lf, Math.Min(iPos, Text.Length))
             If i < 0 Then
-                Text &= ControlChars.Lf
+                If bAppend Then Text &= ControlChars.Lf
                 Return Text.Length
             End If
             Return i + 1
@@ -303,7 +303,7 @@ Namespace WordProcessorStandIns
         End Sub
 
         Public Sub NextLine()
-            Doc.Start = Doc.NextLineStart(Doc.Start)
+            Doc.Start = Doc.NextLineStart(Doc.Start, True)
         End Sub
 
         Public Sub CursorUp()

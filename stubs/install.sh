@@ -25,7 +25,7 @@ values "$reg/geography/info" "COMPANYNAME=LANRILOR" "ProductName=Xam2004 地理"
     "USERNAME=" "USERID=" "REGKEY="
 
 rm -rf "$geo"
-mkdir -p "$geo/Template/Word" "$geo/Template/Ichitaro" "$geo/Source" "$root/HtmlFiles/tutorial" "$root/Utilities"
+mkdir -p "$geo/Template/Word" "$geo/Template/Ichitaro" "$geo/Source" "$root/HtmlFiles/tutorial" "$geo/Utilities"
 cat "$here/../src/IndexTbl_G.sql" "$here/sample/sample.sql" | sqlite3 "$geo/IndexTbl_G.mdb"
 
 # 2x2 white BMP: the blank preview pictures
@@ -37,7 +37,7 @@ bmp "$geo/Template/B5縦-無地.BMP"; bmp "$geo/Template/カスタム設定.bmp"
 printf '<html><body>はじめに</body></html>\n' > "$root/HtmlFiles/first.htm"
 printf '<html><body>操作方法</body></html>\n' > "$root/HtmlFiles/tutorial/index.htm"
 pdf "$root/ManualXam04.pdf"
-printf 'ライブラリ\n' > "$root/Utilities/readme.txt"
+printf 'ライブラリ\n' > "$geo/Utilities/readme.txt"
 
 # The question files: <data folder>\TXT|PDF|Word|Ichitaro\<first 4 of the code>\<code>.<ext>
 put() { mkdir -p "$(dirname "$1")"; printf '%s' "$2" > "$1"; }

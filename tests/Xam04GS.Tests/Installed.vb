@@ -6,6 +6,17 @@ Public Module Installed
         Return GetType(frmMain).Assembly.GetType("System.Data.OleDb." & sName)
     End Function
 
+    'デスクトップの開く係（stubs/bin/xdg-open）とワープロの代役の書き出し先
+    Public ReadOnly OpenerLog As String = "/tmp/xam-opened.log"
+    Public ReadOnly DocumentsDir As String = "/tmp/xam-documents"
+
+    Sub New()
+        Dim sRoot As String = IO.Path.GetFullPath(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../.."))
+        Environment.SetEnvironmentVariable("PATH", IO.Path.Combine(sRoot, "stubs/bin") & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("XAM_OPENER_LOG", OpenerLog)
+        Environment.SetEnvironmentVariable("XAM_DOCUMENTS", DocumentsDir)
+    End Sub
+
     '前回の設定（初期設定済み：Word、プレビュー Normal、全年度）を保存して読み直す
     Public Sub SetUser(Optional ByVal sWpApp As String = "Word")
         Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.CreateSubKey("SOFTWARE\LANRILOR\XAM2004\Geography")

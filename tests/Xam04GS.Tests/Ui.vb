@@ -65,6 +65,9 @@ Public Module Ui
                                    If w.GetType().Name = "MessageBoxForm" Then
                                        texts.Add(CStr(w.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w)))
                                        w.DialogResult = answer
+                                   ElseIf w.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
+                                       texts.Add(w.Text)
+                                       w.AcceptButton.PerformClick()
                                    End If
                                Next
                            End Sub

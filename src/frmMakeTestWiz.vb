@@ -363,7 +363,9 @@ Public Class frmMakeTestWiz
             End If
 
             ' Image.FromFile keeps the bitmap file open while the image is in use.
-            pBoxFormat.Image = Image.FromFile(sBmpFileName)
+            ' Image.FromFile hands the path to the system as it is, so its folders are named here
+            ' with this machine's separator.
+            pBoxFormat.Image = Image.FromFile(sBmpFileName.Replace("\", Path.DirectorySeparatorChar))
 
         Catch ex As Exception
             MessageBox.Show("(lboxSelectFormat_SelectedIndexChanged)エラー番号：" & Err.Number & vbCrLf & Err.Description, "エラーメッセージ")

@@ -4,8 +4,9 @@
 ' file read as UTF-8 text; a template opens as a new document holding the template's text; a
 ' bookmark is the first place where its name stands in the text, and a jump to a bookmark that
 ' is not there throws. Copy / Clip and Paste pass text between documents. When the program makes
-' the application visible, each open document's text is written to a file in the folder that
-' XAM_DOCUMENTS names (default ~/Xam2004-documents), and that file's path is printed.
+' the application visible (Ichitaro starts visible, and shows each paste), each open document's
+' text is written to a file in the folder that XAM_DOCUMENTS names (default ~/Xam2004-documents),
+' and that file's path is printed.
 Imports System.IO
 Imports System.Runtime.InteropServices
 
@@ -58,6 +59,8 @@ Namespace WordProcessorStandIns
         Friend Shared Clipboard As String = ""
         Friend ReadOnly Docs As New List(Of TextDocument)
         Private bVisible As Boolean
+        Private ReadOnly sStamp As String = Now.ToString("yyyyMMdd-HHmmss-fff")
+        Private ReadOnly written As New HashSet(Of String)
 
         Friend ReadOnly Property Active As TextDocument
             Get
@@ -83,14 +86,14 @@ Namespace WordProcessorStandIns
             End Set
         End Property
 
-        Private Sub WriteOut()
+        Friend Sub WriteOut()
             Dim sDir As String = Environment.GetEnvironmentVariable("XAM_DOCUMENTS")
             If String.IsNullOrEmpty(sDir) Then sDir = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "Xam2004-documents")
             Directory.CreateDirectory(sDir)
             For i As Integer = 0 To Docs.Count - 1
-                Dim sFile As String = Path.Combine(sDir, Me.GetType().Name & "-" & Now.ToString("yyyyMMdd-HHmmss-fff") & "-" & (i + 1) & ".txt")
+                Dim sFile As String = Path.Combine(sDir, Me.GetType().Name & "-" & sStamp & "-" & (i + 1) & ".txt")
                 File.WriteAllText(sFile, Docs(i).Text, New Text.UTF8Encoding(False))
-                Console.WriteLine(sFile)
+                If written.Add(sFile) Then Console.WriteLine(sFile)
             Next
         End Sub
     End Class
@@ -264,6 +267,7 @@ Namespace WordProcessorStandIns
         Public Sub New()
             Documents = New IchitaroDocuments(Me)
             TaroLibrary = New TaroLibrary(Me)
+            Visible = True
         End Sub
     End Class
 
@@ -335,6 +339,7 @@ Namespace WordProcessorStandIns
         Public Sub Paste()
             Doc.Insert(Doc.Start, WordProcessor.Clipboard)
             Doc.Start += WordProcessor.Clipboard.Length
+            If app.Visible Then app.WriteOut()
         End Sub
 
         '作業中の文書を閉じる

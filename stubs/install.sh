@@ -50,20 +50,20 @@ wp() { # year file text: the same text as Word and Ichitaro documents
     local d="$geo/Data$1" f="$2"
     put "$d/Word/${f:0:4}/$f.DOC" "$3"; put "$d/Ichitaro/${f:0:4}/$f.JTD" "$3"
 }
-question 2003 D001011 '日本の山地と扇状地について述べよ。'
-question 2003 D001012 '稲作の分布と気候の関係を説明せよ。'
-question 2003 D002011 '人口移動の要因として正しいものを選べ。'
-question 2004 E001011 '石狩平野の農業の特色を論ぜよ。'
-question 2004 E001012 '工業立地の条件を記述せよ。'
-question 2004 E003011 '大阪の都市問題について空欄を埋めよ。'
-question 2004 E004011 '世界の気温と降水のグラフを読み取れ。'
+question 2003 D001G11 '日本の山地と扇状地について述べよ。'
+question 2003 D001G12 '稲作の分布と気候の関係を説明せよ。'
+question 2003 D002G11 '人口移動の要因として正しいものを選べ。'
+question 2004 E001G11 '石狩平野の農業の特色を論ぜよ。'
+question 2004 E001G12 '工業立地の条件を記述せよ。'
+question 2004 E003G11 '大阪の都市問題について空欄を埋めよ。'
+question 2004 E004G11 '世界の気温と降水のグラフを読み取れ。'
 # Before 2004 one file holds an exam: 【１】【２】… then 【解答１】【解答２】…; from 2004 one file
 # holds a question: 【問題】 then 【解答】. A blank line stands before each bookmark and at the end.
-wp 2003 D001010 $'【問題】\n【１】\n日本の山地と扇状地について述べよ。\n\n【２】\n稲作の分布と気候の関係を説明せよ。\n\n【解答１】\n扇状地は山地から出た川が運んだ土砂でできる。\n\n【解答２】\n稲作は夏に高温多雨の地域に広がる。\n\n'
-wp 2003 D002010 $'【問題】\n【１】\n人口移動の要因として正しいものを選べ。\n\n【解答１】\n雇用の機会を求める移動が多い。\n\n'
-wp 2004 E001011 $'【問題】\n石狩平野の農業の特色を論ぜよ。\n\n【解答】\n泥炭地を客土で改良し稲作地帯となった。\n\n'
-wp 2004 E001012 $'【問題】\n工業立地の条件を記述せよ。\n\n【解答】\n原料・市場・労働力・交通の条件がある。\n\n'
-wp 2004 E003011 $'【問題】\n大阪の都市問題について空欄を埋めよ。\n\n【解答】\nドーナツ化現象\n\n'
+wp 2003 D001G10 $'【問題】\n【１】\n日本の山地と扇状地について述べよ。\n\n【２】\n稲作の分布と気候の関係を説明せよ。\n\n【解答１】\n扇状地は山地から出た川が運んだ土砂でできる。\n\n【解答２】\n稲作は夏に高温多雨の地域に広がる。\n\n'
+wp 2003 D002G10 $'【問題】\n【１】\n人口移動の要因として正しいものを選べ。\n\n【解答１】\n雇用の機会を求める移動が多い。\n\n'
+wp 2004 E001G11 $'【問題】\n石狩平野の農業の特色を論ぜよ。\n\n【解答】\n泥炭地を客土で改良し稲作地帯となった。\n\n'
+wp 2004 E001G12 $'【問題】\n工業立地の条件を記述せよ。\n\n【解答】\n原料・市場・労働力・交通の条件がある。\n\n'
+wp 2004 E003G11 $'【問題】\n大阪の都市問題について空欄を埋めよ。\n\n【解答】\nドーナツ化現象\n\n'
 # Windows names files without regard to case, and the program names the same folders and files
 # in several cases (Word and word, ICHITARO, .DOC and .doc): those names are laid out as links.
 ln -s Word "$geo/Template/word"; ln -s Ichitaro "$geo/Template/ICHITARO"

@@ -24,13 +24,16 @@ Public Module Installed
         key.SetValue("IndexSelect", "Normal")
         key.SetValue("DefaultTemplate", "B5縦-無地.dot")
         key.SetValue("TestOutputInfo", "111111")
+        key.SetValue("TestMakeOption", "Auto")
+        key.SetValue("TestMakeRecord", "Yes")
+        key.SetValue("TestMondaiOrder", "0")
         key.Close()
         Set_SubjectCode()
     End Sub
 
     '設定済みのユーザーで、プログラムと同じく frmMain を作って表示する
-    Public Function StartMain() As frmMain
-        SetUser()
+    Public Function StartMain(Optional ByVal sWpApp As String = "Word") As frmMain
+        SetUser(sWpApp)
         pb_iSiborikomiSelectNum = -1
         Dim f As New frmMain
         f.Show()

@@ -7,13 +7,13 @@ Public Class SearchTests
             Dim f As frmMain = StartMain()
             Try
                 Dim expected As New Dictionary(Of Button, String) From {
-                    {f.btnJKNendo2003, "D001011,D001012,D002011"}, {f.btnJKKousyuKokuritu, "E001011,E001012,D001011,D001012"},
-                    {f.btnJKKousyuSiritu, "D002011"}, {f.btnJKKousyuKouritu, "E003011"}, {f.btnJKKousyuCenter, "E004011"},
-                    {f.btnJKHensyuNasi, "E004011"}, {f.btnJKKaitouNasi, "D001012,E004011"}, {f.btnJKMemoAri, "E001011,D001011,E003011"},
-                    {f.btnJKMemoNasi, "E001012,D001012,D002011,E004011"}, {f.btnNanidoEasy, "D002011"}, {f.btnJKNanidoVDifficult, "E001012"},
-                    {f.btnJKKaitouKijutu, "E001012,D001011,D001012"}, {f.btnJKKaitouMark, "E004011"}, {f.btnJKKaitouAnaume, "D001012,E003011"},
-                    {f.btnJKKaitouRonjutu, "E001011,E001012"}, {f.btnJKKaitouSentaku, "D002011"}, {f.btnJKJan, "E004011"}, {f.btnJKMar, "E003011"},
-                    {f.btnJK_A, "D002011"}, {f.btnJK_B, "E003011,E004011"}, {f.btnJKZenki, "E001011,E001012,D001011,D001012"}, {f.btnJKKouki, "E003011"}}
+                    {f.btnJKNendo2003, "D001G11,D001G12,D002G11"}, {f.btnJKKousyuKokuritu, "E001G11,E001G12,D001G11,D001G12"},
+                    {f.btnJKKousyuSiritu, "D002G11"}, {f.btnJKKousyuKouritu, "E003G11"}, {f.btnJKKousyuCenter, "E004G11"},
+                    {f.btnJKHensyuNasi, "E004G11"}, {f.btnJKKaitouNasi, "D001G12,E004G11"}, {f.btnJKMemoAri, "E001G11,D001G11,E003G11"},
+                    {f.btnJKMemoNasi, "E001G12,D001G12,D002G11,E004G11"}, {f.btnNanidoEasy, "D002G11"}, {f.btnJKNanidoVDifficult, "E001G12"},
+                    {f.btnJKKaitouKijutu, "E001G12,D001G11,D001G12"}, {f.btnJKKaitouMark, "E004G11"}, {f.btnJKKaitouAnaume, "D001G12,E003G11"},
+                    {f.btnJKKaitouRonjutu, "E001G11,E001G12"}, {f.btnJKKaitouSentaku, "D002G11"}, {f.btnJKJan, "E004G11"}, {f.btnJKMar, "E003G11"},
+                    {f.btnJK_A, "D002G11"}, {f.btnJK_B, "E003G11,E004G11"}, {f.btnJKZenki, "E001G11,E001G12,D001G11,D001G12"}, {f.btnJKKouki, "E003G11"}}
                 For Each kv In expected
                     Click(f.btnClearJoken)
                     Click(kv.Key)
@@ -33,13 +33,13 @@ Public Class SearchTests
             Try
                 Click(f.btnJKNendo2004)
                 Click(f.btnJKKousyuKokuritu)
-                Assert.Equal({"E001011", "E001012"}, Codes(f.dgResult))
+                Assert.Equal({"E001G11", "E001G12"}, Codes(f.dgResult))
                 Dim msgs = Answering(Sub() Click(f.btnJKKousyuSiritu))
                 Assert.Equal({"該当するデータが１件もありません"}, msgs.ToArray())
-                Assert.Equal({"E001011", "E001012"}, Codes(f.dgResult))
+                Assert.Equal({"E001G11", "E001G12"}, Codes(f.dgResult))
                 Assert.Equal({"全レコード", ">2004年度", ">国立"}, Steps(f))
                 Click(f.btnJKKaitouRonjutu)
-                Assert.Equal({"E001011", "E001012"}, Codes(f.dgResult))
+                Assert.Equal({"E001G11", "E001G12"}, Codes(f.dgResult))
                 Assert.Equal({"全レコード", ">2004年度", ">国立", ">論述"}, Steps(f))
                 msgs = Answering(Sub() Click(f.btnJKKousyuKokuritu))
                 Assert.Empty(msgs)
@@ -59,34 +59,34 @@ Public Class SearchTests
                 Assert.Equal({"文学", "法学", "経済学", "教育学"}, f.cmbJKBunya.Items.Cast(Of String).ToArray())
                 f.cmbJKBunya.SelectedItem = "法学"
                 Click(f.btnJKGakubu)
-                Assert.Equal({"D001011", "D001012"}, Codes(f.dgResult))
+                Assert.Equal({"D001G11", "D001G12"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.cmbJKKanaGyou.SelectedItem = "わ行"
                 Click(f.btnJKDaigaku)
-                Assert.Equal({"D002011"}, Codes(f.dgResult))
+                Assert.Equal({"D002G11"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.cmbJKKanaGyou.SelectedItem = "あ行"
                 f.cmbJKKana.SelectedItem = "お"
                 Click(f.btnJKDaigaku)
-                Assert.Equal({"E003011"}, Codes(f.dgResult))
+                Assert.Equal({"E003G11"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.cmbJKchiiki.SelectedItem = "関東"
                 Assert.Contains("東京都", f.cmbJKTodoufuken.Items.Cast(Of String))
                 Click(f.btnTiiki)
-                Assert.Equal({"D002011"}, Codes(f.dgResult))
+                Assert.Equal({"D002G11"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.cmbJKDaibunrui.SelectedItem = "自然環境"
                 Click(f.btnJKMondaiNaiyou)
-                Assert.Equal({"E001011", "D001011", "D001012", "E004011"}, Codes(f.dgResult))
+                Assert.Equal({"E001G11", "D001G11", "D001G12", "E004G11"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.cmbJKCyubunrui.SelectedItem = "気候"
                 Assert.Equal({"気候区分", "世界の気温と降水"}, f.cmbJKSyoubunrui.Items.Cast(Of String).ToArray())
                 Click(f.btnJKMondaiNaiyou)
-                Assert.Equal({"D001012", "E004011"}, Codes(f.dgResult))
+                Assert.Equal({"D001G12", "E004G11"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.cmbJKSyoubunrui.SelectedItem = "気候区分"
                 Click(f.btnJKMondaiNaiyou)
-                Assert.Equal({"D001012"}, Codes(f.dgResult))
+                Assert.Equal({"D001G12"}, Codes(f.dgResult))
                 Assert.Equal(">気候区分", Steps(f).Last())
             Finally
                 f.Close()
@@ -103,17 +103,17 @@ Public Class SearchTests
                 f.rdoMondai.Checked = True
                 f.cboFreeWord.Text = "稲作"
                 Click(f.btnGo)
-                Assert.Equal({"D001012"}, Codes(f.dgResult))
+                Assert.Equal({"D001G12"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.rdoDaigaku.Checked = True
                 f.cboFreeWord.Text = "早稲田"
                 Click(f.btnGo)
-                Assert.Equal({"D002011"}, Codes(f.dgResult))
+                Assert.Equal({"D002G11"}, Codes(f.dgResult))
                 Click(f.btnClearJoken)
                 f.rdoMemo.Checked = True
                 f.cboFreeWord.Text = "扇状地"
                 Raise(f.cboFreeWord, "KeyPress", New KeyPressEventArgs(ChrW(13)))
-                Assert.Equal({"D001011"}, Codes(f.dgResult))
+                Assert.Equal({"D001G11"}, Codes(f.dgResult))
                 Assert.Equal(3, Query("SELECT KeyWord FROM KeyIndex").Rows.Count)
                 f.rdo50OnJun.Checked = True
                 Assert.Equal({"扇状地", "早稲田", "稲作"}, f.cboFreeWord.Items.Cast(Of String).ToArray())
@@ -165,7 +165,7 @@ Public Class SearchTests
                 Click(f.lvSiborikomi)
                 Assert.Equal(4, Codes(f.dgResult).Length)
                 Click(f.btnForwardJoken)
-                Assert.Equal({"E001011", "E001012"}, Codes(f.dgResult))
+                Assert.Equal({"E001G11", "E001G12"}, Codes(f.dgResult))
                 Click(f.btnBackJoken)
                 Assert.Equal(4, Codes(f.dgResult).Length)
                 Click(f.btnClearJoken)
@@ -239,10 +239,10 @@ Public Class SearchTests
                 f.txtMemo.Text = "図を読む"
                 Raise(f.txtMemo, "LostFocus")
                 Assert.Equal("図を読む", f.dgResult(3, 20))
-                Assert.Equal("図を読む", Query("SELECT MainMemo FROM MainIndex WHERE DaimonNo=?", "D001012").Rows(0)(0))
+                Assert.Equal("図を読む", Query("SELECT MainMemo FROM MainIndex WHERE DaimonNo=?", "D001G12").Rows(0)(0))
             Finally
                 f.Close()
-                Execute("UPDATE MainIndex SET MainMemo = NULL WHERE DaimonNo = ?", "D001012")
+                Execute("UPDATE MainIndex SET MainMemo = NULL WHERE DaimonNo = ?", "D001G12")
             End Try
         End Sub)
     End Sub

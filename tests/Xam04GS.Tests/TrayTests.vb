@@ -12,7 +12,7 @@ Public Class TrayTests
             Try
                 Mouse(f.dgResult, "MouseDown", 1, 0)
                 Mouse(f.dgResult, "MouseUp", 1, 0)
-                Assert.Equal({"E001012"}, Checked(f))
+                Assert.Equal({"E001G12"}, Checked(f))
                 Mouse(f.dgResult, "MouseDown", 1, 0)
                 Mouse(f.dgResult, "MouseUp", 1, 0)
                 Assert.Empty(Checked(f))
@@ -22,7 +22,7 @@ Public Class TrayTests
                 Assert.Empty(Checked(f))
                 Mouse(f.dgResult, "MouseDown", 4, 3, MouseButtons.Right)
                 Click(f.conMenuResult_CheckOn)
-                Assert.Equal({"D002011"}, Checked(f))
+                Assert.Equal({"D002G11"}, Checked(f))
                 Click(f.conMenuResult_CheckOff)
                 Assert.Empty(Checked(f))
             Finally
@@ -40,7 +40,7 @@ Public Class TrayTests
                 Mouse(f.dgResult, "MouseDown", 2, 0)
                 Mouse(f.dgResult, "MouseUp", 2, 0)
                 Click(f.btnAllChecked)
-                Assert.Equal({"E001011", "E001012", "E003011", "E004011"}, Checked(f))
+                Assert.Equal({"E001G11", "E001G12", "E003G11", "E004G11"}, Checked(f))
             Finally
                 f.Close()
             End Try
@@ -55,17 +55,17 @@ Public Class TrayTests
                 Click(f.btnAllChecked)
                 Dim msgs = Answering(Sub() Click(f.btnPutTray))
                 Assert.Equal({"編集なしの問題がふくまれています。これをテストトレイにいれることはできませんでした"}, msgs.ToArray())
-                Assert.Equal({"E001011", "E001012", "D001011", "D001012", "D002011", "E003011"}, Codes(f.dgWel))
+                Assert.Equal({"E001G11", "E001G12", "D001G11", "D001G12", "D002G11", "E003G11"}, Codes(f.dgWel))
                 Assert.Equal("論述の練習に", Rows(f.dgWel).Rows(0)(9))
                 Answering(Sub() Click(f.btnPutTray))
                 Assert.Equal(6, Codes(f.dgWel).Length)
 
                 f.dgWel.CurrentRowIndex = 3
                 Click(f.btnUp)
-                Assert.Equal({"E001011", "E001012", "D001012", "D001011", "D002011", "E003011"}, Codes(f.dgWel))
+                Assert.Equal({"E001G11", "E001G12", "D001G12", "D001G11", "D002G11", "E003G11"}, Codes(f.dgWel))
                 Click(f.btnDown)
                 Click(f.btnDown)
-                Assert.Equal({"E001011", "E001012", "D001011", "D002011", "D001012", "E003011"}, Codes(f.dgWel))
+                Assert.Equal({"E001G11", "E001G12", "D001G11", "D002G11", "D001G12", "E003G11"}, Codes(f.dgWel))
 
                 Answering(Sub() Click(f.btnClearAll), DialogResult.Yes)
                 Assert.Empty(Codes(f.dgWel))
@@ -74,12 +74,12 @@ Public Class TrayTests
                 Raise(f.dgResult, "DoubleClick")
                 Mouse(f.dgResult, "MouseDown", 2, -1)
                 Raise(f.dgResult, "DoubleClick")
-                Assert.Equal({"D001011"}, Codes(f.dgWel))
+                Assert.Equal({"D001G11"}, Codes(f.dgWel))
 
                 SetField(f, "pv_sWhichFrom", "Result")
                 SetField(f, "pv_sDropDownRow", "5")
                 Raise(f.dgWel, "DragDrop", New DragEventArgs(New DataObject(DataFormats.Text, "5"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-                Assert.Equal({"D001011", "E003011"}, Codes(f.dgWel))
+                Assert.Equal({"D001G11", "E003G11"}, Codes(f.dgWel))
             Finally
                 f.Close()
             End Try

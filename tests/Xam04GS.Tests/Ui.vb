@@ -57,8 +57,11 @@ Public Module Ui
     End Sub
 
     'action の間に開いたメッセージボックスを、その文を記録して閉じる（answer のボタンで）
-    Public Function Answering(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
+    'onForm があれば、開いたそれ以外の画面（frmMakeTestWiz など）ごとに一度それを呼ぶ
+    Public Function Answering(ByVal action As Action, Optional ByVal answer As DialogResult = DialogResult.OK, Optional ByVal onForm As Action(Of Form) = Nothing) As List(Of String)
         Dim texts As New List(Of String)
+        Dim seen As New Dictionary(Of Form, Integer)
+        Dim failure As Exception = Nothing
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each w As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -68,6 +71,16 @@ Public Module Ui
                                    ElseIf w.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
                                        texts.Add(w.Text)
                                        w.AcceptButton.PerformClick()
+                                   ElseIf onForm IsNot Nothing AndAlso w.Visible AndAlso Not TypeOf w Is frmMain Then
+                                       ' 読み込みが済んでから（数回見えたあと）、タイマーの外で一度だけ
+                                       seen(w) = If(seen.ContainsKey(w), seen(w), 0) + 1
+                                       If seen(w) = 6 Then w.BeginInvoke(Sub()
+                                                                             Try
+                                                                                 onForm(w)
+                                                                             Catch ex As Exception
+                                                                                 failure = ex
+                                                                             End Try
+                                                                         End Sub)
                                    End If
                                Next
                            End Sub
@@ -79,6 +92,7 @@ Public Module Ui
             t.Stop()
             t.Dispose()
         End Try
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return texts
     End Function
 

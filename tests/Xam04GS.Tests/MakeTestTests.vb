@@ -66,4 +66,80 @@ Public Class MakeTestTests
         End Sub)
     End Sub
 
+    '文書の中の見出し（【１】【解答１】…）の順
+    Private Function Parts(ByVal sDoc As String) As String
+        Return String.Join("", Text.RegularExpressions.Regex.Matches(sDoc, "【(解答)?[０-９]+】").Cast(Of Text.RegularExpressions.Match).Select(Function(m) m.Value))
+    End Function
+
+    <Fact>
+    Public Sub MakeTest_TheFourOrdersGiveTheirPartSequence()
+        OnUiThread(Sub()
+            Dim f As frmMain = StartMain()
+            Try
+                FillTray(f, "E001G11", "D002G11")
+                Dim expected As New Dictionary(Of Func(Of frmMakeTestWiz, RadioButton), String) From {
+                    {Function(w) w.rdoKougo, "【１】【解答１】【２】【解答２】"}, {Function(w) w.rdoBetubetu, "【１】【２】【解答１】【解答２】"},
+                    {Function(w) w.rdoMondaiOnly, "【１】【２】"}, {Function(w) w.rdoKaitouOnly, "【解答１】【解答２】"}}
+                For Each kv In expected
+                    Dim sDoc As String = Nothing
+                    MakeTest(f, Sub(wiz)
+                                    wiz.chkHistory.Checked = False
+                                    kv.Key(wiz).Checked = True
+                                    Click(wiz.btnMakeTest)
+                                End Sub, sDoc)
+                    Assert.Equal(kv.Value, Parts(sDoc))
+                Next
+            Finally
+                f.Close()
+            End Try
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MakeTest_InIchitaroQuestionsThenAnswers()
+        OnUiThread(Sub()
+            Dim f As frmMain = StartMain("Ichitaro")
+            Try
+                FillTray(f, "E001G11", "D002G11")
+                Dim sDoc As String = Nothing
+                Dim msgs = MakeTest(f, Sub(wiz)
+                                           Assert.Equal("B5縦-無地.jtt", wiz.lboxSelectFormat.SelectedItem)
+                                           wiz.chkHistory.Checked = False
+                                           wiz.rdoBetubetu.Checked = True
+                                           Click(wiz.btnMakeTest)
+                                       End Sub, sDoc)
+                Assert.Empty(msgs)
+                Assert.Equal("【１】【２】【解答１】【解答２】", Parts(sDoc))
+                Dim iAt As Integer = 0
+                For Each p As String In {"【１】" & vbLf & "<E001G11> 2004 北海道大学", "石狩平野の農業の特色を論ぜよ。", "【２】" & vbLf & "<D002G11>", "人口移動の要因として正しいものを選べ。",
+                                         "【解答１】", "泥炭地を客土で改良し稲作地帯となった。", "【解答２】", "雇用の機会を求める移動が多い。"}
+                    Dim i As Integer = sDoc.IndexOf(p, iAt)
+                    Assert.True(i >= iAt, "not in order: " & p & vbLf & sDoc)
+                    iAt = i
+                Next
+            Finally
+                f.Close()
+            End Try
+        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub MakeTest_IsRefusedForAnEmptyTrayNoneCheckedOrMoreThanTwenty()
+        OnUiThread(Sub()
+            Dim f As frmMain = StartMain()
+            Try
+                Assert.Equal({"作成する問題をテストトレイに追加してください"}, MakeTest(f, Sub(w) Assert.True(False, "opened"), Nothing).ToArray())
+                FillTray(f, "E001G11")
+                Rows(f.dgWel).Rows(0)(0) = False
+                Assert.Equal({"チェックが１つもつけられていません"}, MakeTest(f, Sub(w) Assert.True(False, "opened"), Nothing).ToArray())
+                For i As Integer = 1 To 21
+                    Rows(f.dgWel).Rows.Add(True, "E001G1" & i)
+                Next
+                Assert.Equal({"１度にテスト作成できるのは２０までです。"}, MakeTest(f, Sub(w) Assert.True(False, "opened"), Nothing).ToArray())
+            Finally
+                f.Close()
+            End Try
+        End Sub)
+    End Sub
+
 End Class

@@ -52,6 +52,13 @@ Public Module Ui
         Application.DoEvents()
     End Sub
 
+    'ツリーのノードの上でマウスのイベントを起こす
+    Public Sub Mouse(ByVal tv As TreeView, ByVal sEvent As String, ByVal node As TreeNode, Optional ByVal button As MouseButtons = MouseButtons.Left)
+        Dim e As New MouseEventArgs(button, 1, node.Bounds.X + 2, node.Bounds.Y + node.Bounds.Height \ 2, 0)
+        tv.GetType().GetMethod("On" & sEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(MouseEventArgs)}, Nothing).Invoke(tv, {e})
+        Application.DoEvents()
+    End Sub
+
     Public Sub SetField(ByVal o As Object, ByVal sName As String, ByVal value As Object)
         o.GetType().GetField(sName, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(o, value)
     End Sub
@@ -69,7 +76,6 @@ Public Module Ui
                                        texts.Add(CStr(w.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(w)))
                                        w.DialogResult = answer
                                    ElseIf w.GetType().FullName = "System.Windows.Forms.CommonDialog+DialogForm" Then
-                                       texts.Add(w.Text)
                                        w.AcceptButton.PerformClick()
                                    ElseIf onForm IsNot Nothing AndAlso w.Visible AndAlso Not TypeOf w Is frmMain Then
                                        ' 読み込みが済んでから（数回見えたあと）、タイマーの外で一度だけ
@@ -79,6 +85,7 @@ Public Module Ui
                                                                                  onForm(w)
                                                                              Catch ex As Exception
                                                                                  failure = ex
+                                                                                 w.Close()
                                                                              End Try
                                                                          End Sub)
                                    End If

@@ -24,9 +24,23 @@ values "$reg/geography" "InstallDir=$geo" "TempDir=$geo/Template" "SourceDir=$ge
 values "$reg/geography/info" "COMPANYNAME=LANRILOR" "ProductName=Xam2004 地理" "ProductVersion=1.0.0" \
     "USERNAME=" "USERID=" "REGKEY="
 
+# The installing user is the administrator (UserLevel admin); only that value of the user's is set.
+user="${MONO_REGISTRY_PATH:-$HOME/.mono/registry}/CurrentUser/software/lanrilor/xam2004/geography"
+if ! grep -qs 'name="UserLevel"' "$user/values.xml"; then
+    if [ -f "$user/values.xml" ]; then
+        sed -i 's#</values>#  <value name="UserLevel" type="string">admin</value>\n</values>#' "$user/values.xml"
+    else
+        values "$user" "UserLevel=admin"
+    fi
+fi
+
 rm -rf "$geo"
 mkdir -p "$geo/Template/Word" "$geo/Template/Ichitaro" "$geo/Source" "$root/HtmlFiles/tutorial" "$geo/Utilities"
 cat "$here/../src/IndexTbl_G.sql" "$here/sample/sample.sql" | sqlite3 "$geo/IndexTbl_G.mdb"
+# The copy tool of the question CDs, the maker's: a plain stand-in that says it ran.
+printf '#!/bin/bash\n# STAND-IN for the maker'"'"'s question copy tool.\necho "XamCopyTool stand-in ran" | tee -a "${XAM_OPENER_LOG:-$HOME/Xam2004-opened.log}"\n' > "$root/XamCopyTool.exe"
+chmod +x "$root/XamCopyTool.exe"
+
 
 # 2x2 white BMP: the blank preview pictures
 bmp() { printf 'Qk1GAAAAAAAAADYAAAAoAAAAAgAAAAIAAAABABgAAAAAABAAAAATCwAAEwsAAAAAAAAAAAAA////////AAD///////8AAA==' | base64 -d > "$1"; }
@@ -50,6 +64,8 @@ wp() { # year file text: the same text as Word and Ichitaro documents
     local d="$geo/Data$1" f="$2"
     put "$d/Word/${f:0:4}/$f.DOC" "$3"; put "$d/Ichitaro/${f:0:4}/$f.JTD" "$3"
 }
+# The options check a year's data folder by its TXT\<year letter>000 folder.
+mkdir -p "$geo/Data2003/TXT/D000" "$geo/Data2004/TXT/E000"
 question 2003 D001G11 '日本の山地と扇状地について述べよ。'
 question 2003 D001G12 '稲作の分布と気候の関係を説明せよ。'
 question 2003 D002G11 '人口移動の要因として正しいものを選べ。'

@@ -27,6 +27,10 @@ Public Module Installed
         key.SetValue("TestMakeOption", "Auto")
         key.SetValue("TestMakeRecord", "Yes")
         key.SetValue("TestMondaiOrder", "0")
+        key.SetValue("UserLevel", "admin")
+        For Each sYear As String In {"00", "01", "02", "03", "04"}
+            key.SetValue("Select" & sYear, "true")
+        Next
         key.Close()
         Set_SubjectCode()
     End Sub

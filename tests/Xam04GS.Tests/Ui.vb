@@ -83,6 +83,7 @@ Public Module Ui
                                        If seen(w) = 6 Then w.BeginInvoke(Sub()
                                                                              Try
                                                                                  onForm(w)
+                                                                                 If w.Visible Then Throw New Exception(w.GetType().Name & " stayed open")
                                                                              Catch ex As Exception
                                                                                  failure = ex
                                                                                  w.Close()

@@ -32,9 +32,14 @@ Public Class MakeTestTests
             Try
                 FillTray(f, "D001G12", "E003G11")
                 Dim sDoc As String = Nothing
-                Dim listed As String() = Nothing
+                Dim listed As String() = Nothing, dragged As String() = Nothing
                 Dim msgs = MakeTest(f, Sub(wiz)
                                            listed = Rows(wiz.dgMakeTest).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+                                           Mouse(wiz.dgMakeTest, "MouseDown", 0, 1)
+                                           Mouse(wiz.dgMakeTest, "MouseUp", 1, 1)
+                                           dragged = Rows(wiz.dgMakeTest).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+                                           Mouse(wiz.dgMakeTest, "MouseDown", 1, 1)
+                                           Mouse(wiz.dgMakeTest, "MouseUp", 0, 1)
                                            Assert.Equal("B5縦-無地.dot", wiz.lboxSelectFormat.SelectedItem)
                                            Assert.NotNull(wiz.pBoxFormat.Image)
                                            wiz.rdoKougo.Checked = True
@@ -42,6 +47,7 @@ Public Class MakeTestTests
                                        End Sub, sDoc)
                 Assert.Empty(msgs)
                 Assert.Equal({"D001G12", "E003G11"}, listed)
+                Assert.Equal({"E003G11", "D001G12"}, dragged)
                 Dim parts = {"【１】<D001G12> 2003 北海道大学 2/25 前期 文学部・法学部 [メモ]なし [検索条件]  [分類]稲作/気候区分" & vbLf & "稲作の分布と気候の関係を説明せよ。",
                              "【解答１】<D001G12>", "扇状地は", "稲作は夏に高温多雨の地域に広がる。",
                              "【２】<E003G11> 2004 大阪市立大学 3/12 後期 B日程 経済学部 [メモ]都市問題の基本 ",

@@ -162,7 +162,15 @@ Partial Public Class frmMain
                     dt.Columns.Add(pv_sTbl2MappingName(i), Type.GetType("System.String"))
                 End If
             Next
+            ' Mono's DataGrid keeps the selected rows across SetDataBinding, and a read-only grid
+            ' bound to an empty table cannot take its first row: unselect the rows, and bind
+            ' before making the tray read-only again, as Load does.
+            For i = 0 To GetMaxRow(dgWel) - 1
+                dgWel.UnSelect(i)
+            Next
+            dgWel.ReadOnly = False
             dgWel.SetDataBinding(ds, "t_Wel")
+            dgWel.ReadOnly = True
         Catch
             MessageBox.Show("(btnClearAll_Click)エラー番号：" & CStr(Err.Number) & vbCrLf & Err.Description, "エラーメッセージ")
         End Try

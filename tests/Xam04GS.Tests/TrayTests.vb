@@ -80,6 +80,9 @@ Public Class TrayTests
                 SetField(f, "pv_sDropDownRow", "5")
                 Raise(f.dgWel, "DragDrop", New DragEventArgs(New DataObject(DataFormats.Text, "5"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                 Assert.Equal({"D001G11", "E003G11"}, Codes(f.dgWel))
+                f.dgWel.CurrentRowIndex = 1
+                Click(f.btnUp)
+                Assert.Equal({"E003G11", "D001G11"}, Codes(f.dgWel))
             Finally
                 f.Close()
             End Try

@@ -1,4 +1,4 @@
-'検索 SQL の組み立てと絞り込み履歴（データベースなし）
+'検索 SQL の組み立てと絞り込み履歴
 Public Class SearchSqlTests
 
     Private Sub ChooseYears(ByVal b2003 As Boolean, ByVal b2004 As Boolean, Optional ByVal bOthers As Boolean = False)
@@ -18,6 +18,18 @@ Public Class SearchSqlTests
         Assert.Contains(" FROM 検索結果表示用クエリ WHERE ( MainIndex.NendoCode = 2003  or  MainIndex.NendoCode = 2004 ) ORDER BY FileID,DaimonID", pb_sSql)
         Assert.Equal(0, pb_iSqlHistoryNum)
         Assert.Equal(pb_sSql, pb_sSqlHistory(0))
+    End Sub
+
+    <Fact>
+    Public Sub SearchQuery_GivesEverySampleRecordThroughTheSavedQuery()
+        ChooseYears(True, True, True)
+        InitSQL()
+        Dim dt As DataTable = Query(pb_sSql)
+        Assert.Equal(7, dt.Rows.Count)
+        Assert.Equal("問題ｺｰﾄﾞ", dt.Columns(1).ColumnName)
+        Assert.Equal("E001G11", dt.Rows(0)(1))
+        Assert.Equal("北海道大学", dt.Rows(0)(5))
+        Assert.Equal("平野", dt.Rows(0)(10))
     End Sub
 
     <Fact>

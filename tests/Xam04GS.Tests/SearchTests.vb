@@ -9,7 +9,7 @@ Public Class SearchTests
                 Dim expected As New Dictionary(Of Button, String) From {
                     {f.btnJKNendo2003, "D001G11,D001G12,D002G11"}, {f.btnJKKousyuKokuritu, "E001G11,E001G12,D001G11,D001G12"},
                     {f.btnJKKousyuSiritu, "D002G11"}, {f.btnJKKousyuKouritu, "E003G11"}, {f.btnJKKousyuCenter, "E004G11"},
-                    {f.btnJKHensyuNasi, "E004G11"}, {f.btnJKKaitouNasi, "D001G12,E004G11"}, {f.btnJKMemoAri, "E001G11,D001G11,E003G11"},
+                    {f.btnJKHensyuAri, "E001G11,E001G12,D001G11,D001G12,D002G11,E003G11"}, {f.btnJKHensyuNasi, "E004G11"}, {f.btnJKKaitouNasi, "D001G12,E004G11"}, {f.btnJKMemoAri, "E001G11,D001G11,E003G11"},
                     {f.btnJKMemoNasi, "E001G12,D001G12,D002G11,E004G11"}, {f.btnNanidoEasy, "D002G11"}, {f.btnJKNanidoVDifficult, "E001G12"},
                     {f.btnJKKaitouKijutu, "E001G12,D001G11,D001G12"}, {f.btnJKKaitouMark, "E004G11"}, {f.btnJKKaitouAnaume, "D001G12,E003G11"},
                     {f.btnJKKaitouRonjutu, "E001G11,E001G12"}, {f.btnJKKaitouSentaku, "D002G11"}, {f.btnJKJan, "E004G11"}, {f.btnJKMar, "E003G11"},
@@ -197,9 +197,10 @@ Public Class SearchTests
                 Click(f.btnNext)
                 Assert.Equal("2", f.txtRecCount.Text)
                 Assert.Equal("難", f.txtNanido.Text)
-                Mouse(f.dgResult, "MouseDown", 2, 3)
-                Mouse(f.dgResult, "MouseUp", 2, 3)
-                Assert.Equal("3", f.txtRecCount.Text)
+                Mouse(f.dgResult, "MouseDown", 3, 3)
+                Mouse(f.dgResult, "MouseUp", 3, 3)
+                Assert.Equal("4", f.txtRecCount.Text)
+                Assert.Equal("気候区分", f.txtBunrui2.Text)
 
                 Click(f.MenuEPreView)
                 Assert.False(f.PanelRight.Visible)

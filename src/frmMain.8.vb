@@ -31,6 +31,9 @@ Partial Public Class frmMain
         ' Mono raises Load before the first Activated: the start-up work of Activated (mutex,
         ' setup wizard, start-up window) runs here first, once, so that Load sees its settings.
         frmMain_Activated(sender, e)
+        ' Mono spaces a small-icon list's items by its first column's width, which Windows uses
+        ' only in the Details view; without the columns the narrowing steps lie side by side.
+        lvSiborikomi.Columns.Clear()
         Try
             ' A path that was already set is kept. The database name is derived from the subject
             ' settings only when none exists yet.

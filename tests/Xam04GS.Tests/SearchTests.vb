@@ -161,7 +161,9 @@ Public Class SearchTests
             Try
                 Click(f.btnJKNendo2004)
                 Click(f.btnJKKousyuKokuritu)
-                f.lvSiborikomi.Items(1).Selected = True
+                ' A click takes the step under the mouse, a few pixels inside its label.
+                Dim p As System.Drawing.Point = f.lvSiborikomi.Items(1).Position
+                f.lvSiborikomi.GetItemAt(p.X + 3, p.Y + 3).Selected = True
                 Click(f.lvSiborikomi)
                 Assert.Equal(4, Codes(f.dgResult).Length)
                 Click(f.btnForwardJoken)

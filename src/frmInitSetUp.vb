@@ -120,6 +120,7 @@ Public Class frmInitSetUp
 			PutReg()
 			Set_SubjectCode()
 			Me.Close()
+			Exit Sub
 		End If
 		
 		pv_iPanelNum = pv_iPanelNum + 1

@@ -74,10 +74,11 @@ Partial Public Class frmMain
                     Try
                         ' Bookmark arrays are indexed from zero, so iDaimonID - 1 marks the start
                         ' of this question and iDaimonID marks the next one. If the start bookmark
-                        ' is missing, the opened source is closed and nothing is pasted.
+                        ' is missing, the opened source is closed, Word quits and nothing is pasted.
                         .Selection.Goto(-1, , , sDocStart)
                     Catch ex As Exception
                         .ActiveWindow.Close()
+                        .Quit(0)
                         objWp = Nothing
                         MessageBox.Show("ブックマークが見つかりません", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Return
@@ -175,6 +176,8 @@ Partial Public Class frmMain
                     Try
                         .TaroLibrary.JumpBookmark(sDocStart)
                     Catch ex As Exception
+                        ' The source, then the template document are closed.
+                        .TaroLibrary.Quit()
                         .TaroLibrary.Quit()
                         objWp = Nothing
                         MessageBox.Show("ブックマークが見つかりません", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -254,6 +257,8 @@ Partial Public Class frmMain
             objWp = Nothing
 
         Catch ex As Exception
+            ' A hidden Word is quit without saving (0: wdDoNotSaveChanges).
+            If strctMySubject.sInitWpApp.ToLower = "word" AndAlso Not objWp Is Nothing Then objWp.Quit(0)
             MessageBox.Show("(DispWpFile_B)" & "エラー番号：" & CStr(Err.Number) & vbCrLf & Err.Description, "エラーメッセージ")
         End Try
 

@@ -195,14 +195,16 @@ Partial Public Class frmMain
                                 , "エラー", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
                 Try
-                    ' Opens with the associated application. A failure here is ignored without a
-                    ' message.
+                    ' Opens with the associated application. A failure here is reported.
                     System.Diagnostics.Process.Start(sTxtFile)
                 Catch ex As Exception
+                    MessageBox.Show("(DispTxtFile)エラー番号：" & CStr(Err.Number) & vbCrLf & Err.Description _
+                                    , "エラーメッセージ")
                 End Try
             End If
             Cursor = Cursors.Default
         Catch ex As Exception
+            Cursor = Cursors.Default
             MessageBox.Show("(DispTxtFile)エラー番号：" & CStr(Err.Number) & vbCrLf & Err.Description _
                             , "エラーメッセージ")
         End Try

@@ -258,6 +258,8 @@ Partial Public Class frmMain
 
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            dgResult.Enabled = True
+            BtnControl(True)
             MessageBox.Show("(btnAllChecked_Click)エラー番号：" & Err.Number & vbCrLf & Err.Description, _
             "エラーメッセージ")
         End Try

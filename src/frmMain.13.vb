@@ -264,8 +264,8 @@ Partial Public Class frmMain
 
 			sJoken = ""
 			' Index 0 is skipped, and texts from 1 up to the selected index are joined. With items
-			' "all", ">A", ">B" and step 2 selected, this gives ">A>B".
-			For iI = 1 To iLenI - 1
+			' "all", ">A", ">B" and step 2 selected, this gives ">A>B"; with step 0 it gives "".
+			For iI = 1 To Math.Min(pb_iSiborikomiSelectNum, iLenI - 1)
 
 				sJoken = sJoken & lvSiborikomi.Items(iI).Text
 
@@ -555,6 +555,7 @@ Partial Public Class frmMain
 		Dim sSQL As String
 		Dim dt As DataTable
 		Dim sErr As String
+		Dim sRet As String
 
 		Try
 
@@ -579,9 +580,12 @@ Partial Public Class frmMain
 			' An unseen word gets a new KeyIndex row. A known word only gets its KeyDate
 			' refreshed, so this path never stores a word twice.
 			If dt.Rows.Count = 0 Then
-				Call Set_KeyIndex(sErr)
+				sRet = Set_KeyIndex(sErr)
 			Else
-				Call Set_KeyDate(sErr)
+				sRet = Set_KeyDate(sErr)
+			End If
+			If sRet <> "" Then
+				MessageBox.Show("(InsertKeyWord)" & "エラー番号：" & sRet & vbCrLf & sErr, "エラーメッセージ")
 			End If
         Catch exExcept As Exception
             'エラーが発生した時の処理
@@ -623,6 +627,7 @@ Partial Public Class frmMain
             '例外が発生した時の処理
             sErr = CStr(Err.Number)
             sErrMsg = Err.Description
+            Cn.Close()
             Set_KeyDate = sErr
 
         End Try
@@ -660,6 +665,7 @@ Partial Public Class frmMain
             '例外が発生した時の処理
             sErr = CStr(Err.Number)
             sErrMsg = Err.Description
+            Cn.Close()
             Set_KeyIndex = sErr
 
         End Try
@@ -766,6 +772,7 @@ Partial Public Class frmMain
             'エラーが発生した時の処理
             sErr = CStr(Err.Number)
             sErrMsg = Err.Description
+            cn.Close()
             Del_KeyIndex = sErr
 
         End Try

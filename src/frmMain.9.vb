@@ -463,6 +463,8 @@ Partial Public Class frmMain
             End If
             ' Shows the 1-based row position, so -1 displays 0.
             txtRecCount.Text = CStr(iSelectLine + 1)
+            ' With no row there are no cells to read.
+            If iSelectLine < 0 Then Exit Sub
             If GetStringFromDataGrid(dgResult, iSelectLine, 8) = pv_sHensyu_Exist Then
                 btnDispWpApp.Enabled = True     '問題のみサポート
                 btnDispWpAppAll.Enabled = True  '解説付きサポート
@@ -553,6 +555,7 @@ Partial Public Class frmMain
             ' reload.
             dgResult(iSelectLine, pv_ciMaxDispCol) = sMemo
         Catch
+            dbConn.Close()
             MessageBox.Show("(txtMemo_LostFocus)エラー番号：" & CStr(Err.Number) & vbCrLf & Err.Description, "エラーメッセージ")
         End Try
     End Sub

@@ -471,6 +471,7 @@ Partial Public Class frmMain
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             MessageBox.Show("(conMenuTrVw_Kakunou_Click)エラー番号：" & _
                 Err.Number & vbCrLf & Err.Description, "エラーメッセージ")
 
@@ -668,9 +669,10 @@ Partial Public Class frmMain
 
         Try
 
-            For Each pn In tvHistory.Nodes
+            ' The nodes are walked in copies, as nodes are removed from the collections on the way.
+            For Each pn In New ArrayList(tvHistory.Nodes)
                 iDate = 0
-                For Each pn2 In pn.Nodes
+                For Each pn2 In New ArrayList(pn.Nodes)
                     iFile = 0
                     For Each pn3 In pn2.Nodes
                         iFile = iFile + 1

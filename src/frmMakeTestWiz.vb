@@ -1266,9 +1266,10 @@ Public Class frmMakeTestWiz
                 iHistoryKey = iHistoryKey + 1
 
                 sx = AddTestLogIndex(idx, sErrMsg)
+                If sx <> "" Then Return sx
             Next
 
-            ' Only the last insert's result is returned.
+            ' A failed insert ends the loop, and its result is returned.
             Return sx
 
         Catch ex As Exception

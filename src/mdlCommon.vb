@@ -450,7 +450,7 @@ Module mdlCommon
     Public Sub MakeJokenNendo(ByVal iYear As Integer)
         Dim iNendoCode As Integer
 
-        ' Worked example: iYear 26 gives 2004.
+        ' Worked example: iYear 2004 gives 26, the fifth and sixth characters of its FileIDs.
         iNendoCode = 2030 - iYear
 
         ' Every filter appends to pb_sWhere with AND, or starts it when empty, then rebuilds
@@ -978,6 +978,7 @@ Module mdlCommon
         Catch eT As Exception
             sRet = Err.Number
             sErrMsg = Err.Description
+            cn.Close()
             Set_SetName = sRet
         End Try
     End Function
@@ -1007,6 +1008,7 @@ Module mdlCommon
         Catch eT As Exception
             sRet = Err.Number
             sErrMsg = Err.Description
+            cn.Close()
             Del_TestLogIndex = sRet
         End Try
     End Function
@@ -1018,6 +1020,8 @@ Module mdlCommon
         Dim sLine As String
         Dim sErrMsg As String
         Dim sRet As String
+        Dim fs As FileStream
+        Dim sw As StreamWriter
         Try
             sErrMsg = ""
             sRet = GetAllHistory(strctHistory, sErrMsg)
@@ -1031,11 +1035,11 @@ Module mdlCommon
             If File.Exists(sCSVFileName) = True Then
                 File.Delete(sCSVFileName)
             End If
-            Dim fs As FileStream = File.OpenWrite(sCSVFileName)
+            fs = File.OpenWrite(sCSVFileName)
             ' Encoding.Default is the system ANSI code page. Inport_His_CSV reads with the same
             ' encoding, so an export and import on machines with different code pages garble the
             ' Japanese text.
-            Dim sw As StreamWriter = New StreamWriter(fs, System.Text.Encoding.Default)
+            sw = New StreamWriter(fs, System.Text.Encoding.Default)
             sw.BaseStream.Seek(0, SeekOrigin.End)
             ' The header must keep more than 10 commas, because ChkCSVFormat decides the 2004
             ' layout from the header alone.
@@ -1070,6 +1074,8 @@ Module mdlCommon
             Export_His_CSV = sErrMsg
         Catch eT As Exception
             sErrMsg = CStr(Err.Number) & ":" & Err.Description
+            If Not sw Is Nothing Then sw.Close()
+            If Not fs Is Nothing Then fs.Close()
             Export_His_CSV = sErrMsg
         End Try
     End Function
@@ -1117,6 +1123,7 @@ Module mdlCommon
                     'データの蓄積
                     sRet = GetMaxTestRenban(iTestKey, sErrMsg)
                     If sRet <> "" Then
+                        sReader.close()
                         Inport_His_CSV = sRet
                         Exit Function
                     End If
@@ -1126,6 +1133,7 @@ Module mdlCommon
                     If iPreTestID <> strctHistory.iTestID Then
                         sRet = GetMaxTestID(iTestID, sErrMsg)
                         If sRet <> "" Then
+                            sReader.close()
                             Inport_His_CSV = sRet
                             Exit Function
                         End If
@@ -1155,6 +1163,7 @@ Module mdlCommon
             Inport_His_CSV = sErrMsg
         Catch eT As Exception
             sErrMsg = CStr(Err.Number) & ":" & Err.Description
+            If Not sReader Is Nothing Then sReader.close()
             Inport_His_CSV = sErrMsg
         End Try
     End Function
@@ -1196,6 +1205,7 @@ Module mdlCommon
             AddTestLogIndex = sErrMsg
         Catch eT As Exception
             sErrMsg = Err.Description
+            cn.Close()
             AddTestLogIndex = CStr(Err.Number)
         End Try
     End Function
@@ -1348,10 +1358,11 @@ Module mdlCommon
             End If
             divideHistoryData = strctHistory
         Catch eT As Exception
-            ' On a parse error the partly filled record is still returned after the message, and
-            ' the caller goes on to check and insert it.
+            ' On a parse error the message is shown and the error passes on to the caller, which
+            ' stops the import there, so the partly filled record is not inserted.
             MsgBox("エラー：" & Err.Number & vbCrLf & Err.Description)
             divideHistoryData = strctHistory
+            Throw
         End Try
 
     End Function

@@ -118,7 +118,7 @@ Namespace WordProcessorStandIns
             End Get
         End Property
 
-        Public Sub Quit()
+        Public Sub Quit(Optional ByVal SaveChanges As Object = Nothing)
             Docs.Clear()
         End Sub
     End Class

@@ -57,6 +57,11 @@ Public Class HistoryTests
                 Mouse(f.tvHistory, "MouseDown", f.tvHistory.Nodes(0).Nodes(0).Nodes(1))
                 Answering(Sub() Click(f.conMenuTrVw_DeleteNode), DialogResult.Yes)
                 Assert.Equal({"D001G11", "E003G11"}, Query("SELECT DaimonNo FROM TestLogIndex ORDER BY DaimonNo").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+                ' A deleted set leaves its date and the sets after it in the tree.
+                f.tvHistory.ExpandAll()
+                Mouse(f.tvHistory, "MouseDown", f.tvHistory.Nodes(0).Nodes(0))
+                Answering(Sub() Click(f.conMenuTrVw_DeleteNode), DialogResult.Yes)
+                Assert.Equal("2004/06/27{2[E003G11]}", Tree(f.tvHistory))
                 f.tvHistory.ExpandAll()
                 Mouse(f.tvHistory, "MouseDown", f.tvHistory.Nodes(0))
                 Answering(Sub() Click(f.conMenuTrVw_DeleteNode), DialogResult.Yes)

@@ -170,6 +170,11 @@ Public Class SearchTests
                 Assert.Equal({"E001G11", "E001G12"}, Codes(f.dgResult))
                 Click(f.btnBackJoken)
                 Assert.Equal(4, Codes(f.dgResult).Length)
+                ' Back on 全レコード, a question goes into the tray with no search condition.
+                Click(f.btnBackJoken)
+                Mouse(f.dgResult, "MouseDown", 0, 3, MouseButtons.Right)
+                Click(f.conMenuResult_TrayIn)
+                Assert.Equal(" ", Rows(f.dgWel).Rows(0)(10))
                 Click(f.btnClearJoken)
                 Assert.Equal(7, Codes(f.dgResult).Length)
                 Assert.Equal({"全レコード"}, Steps(f))

@@ -236,7 +236,8 @@ Partial Public Class frmMain
             iRows = dtResult.Rows.Count
             dgResult.Enabled = False
             For i = 0 To iRows - 1
-                iEIM_KousyuCode = CInt(dgResult.Item(i, 2))
+                ' Read from the table row that is written below: a header click sorts only the grid.
+                iEIM_KousyuCode = CInt(dtResult.Rows(i).Item(2))
                 ' Only rows whose year has a data directory are ticked or unticked; other rows
                 ' keep their state. A value is written only when it differs from bFlg.
                 If (iEIM_KousyuCode = 2000 And strctMySubject.sDataDir(0) <> "" Or _

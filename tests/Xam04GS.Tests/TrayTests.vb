@@ -39,6 +39,10 @@ Public Class TrayTests
                 strctMySubject.sDataDir(3) = ""
                 Mouse(f.dgResult, "MouseDown", 2, 0)
                 Mouse(f.dgResult, "MouseUp", 2, 0)
+                ' A click on the 年度 header puts the 2003 rows first.
+                Dim r As Rectangle = f.dgResult.GetCellBounds(0, 2)
+                Raise(f.dgResult, "MouseDown", New MouseEventArgs(MouseButtons.Left, 1, r.X + 5, r.Y - 5, 0))
+                Assert.Equal("D001G11", f.dgResult(0, 1))
                 Click(f.btnAllChecked)
                 Assert.Equal({"E001G11", "E001G12", "E003G11", "E004G11"}, Checked(f))
             Finally

@@ -2,6 +2,7 @@ Imports System.XML
 Imports System.Data.OleDb
 Imports System.Threading
 Imports Microsoft.Win32
+Imports System.Drawing.Printing
 
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form

@@ -1,9 +1,0 @@
-Option Strict Off
-Option Explicit On
-Imports System.Data.OleDb
-
-Partial Public Class frmMain
-	Inherits System.Windows.Forms.Form
-#Region " Windows フォーム デザイナで生成されたコード "
-#End Region
-End Class

@@ -770,7 +770,7 @@ Partial Public Class frmMain
 		'
 		Me.cboFreeWord.Location = New System.Drawing.Point(8, 32)
 		Me.cboFreeWord.Name = "cboFreeWord"
-		Me.cboFreeWord.Size = New System.Drawing.Size(160, pv_ciMaxDispCol)
+		Me.cboFreeWord.Size = New System.Drawing.Size(160, 20)
 		Me.cboFreeWord.TabIndex = 9
 		'
 		'btnGo
@@ -781,7 +781,7 @@ Partial Public Class frmMain
 		Me.btnGo.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnGo.Location = New System.Drawing.Point(176, 32)
 		Me.btnGo.Name = "btnGo"
-		Me.btnGo.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.btnGo.Size = New System.Drawing.Size(20, 20)
 		Me.btnGo.TabIndex = 5
 		'
 		'TabCtrKensakuJoken
@@ -789,7 +789,7 @@ Partial Public Class frmMain
 		Me.TabCtrKensakuJoken.Controls.AddRange(New System.Windows.Forms.Control() {Me.TabPage1, Me.TabPage2, Me.TabPage5, Me.TabPage3, Me.TabPage6, Me.TabPage7, Me.TabPage4, Me.TabPage8})
 		Me.TabCtrKensakuJoken.Dock = System.Windows.Forms.DockStyle.Bottom
 		Me.TabCtrKensakuJoken.HotTrack = True
-		Me.TabCtrKensakuJoken.ItemSize = New System.Drawing.Size(170, pv_ciColumnDaimonID)
+		Me.TabCtrKensakuJoken.ItemSize = New System.Drawing.Size(170, 22)
 		Me.TabCtrKensakuJoken.Location = New System.Drawing.Point(0, 125)
 		Me.TabCtrKensakuJoken.Multiline = True
 		Me.TabCtrKensakuJoken.Name = "TabCtrKensakuJoken"
@@ -816,7 +816,7 @@ Partial Public Class frmMain
 		Me.btnJKNendo2000.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKNendo2000.Location = New System.Drawing.Point(120, 36)
 		Me.btnJKNendo2000.Name = "btnJKNendo2000"
-		Me.btnJKNendo2000.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKNendo2000.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKNendo2000.TabIndex = 34
 		Me.btnJKNendo2000.Text = "2000年"
 		'
@@ -828,7 +828,7 @@ Partial Public Class frmMain
 		Me.btnJKKousyuKouritu.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKousyuKouritu.Location = New System.Drawing.Point(120, 108)
 		Me.btnJKKousyuKouritu.Name = "btnJKKousyuKouritu"
-		Me.btnJKKousyuKouritu.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKKousyuKouritu.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKKousyuKouritu.TabIndex = 33
 		Me.btnJKKousyuKouritu.Text = "公立"
 		'
@@ -840,7 +840,7 @@ Partial Public Class frmMain
 		Me.btnJKMemoNasi.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKMemoNasi.Location = New System.Drawing.Point(120, 200)
 		Me.btnJKMemoNasi.Name = "btnJKMemoNasi"
-		Me.btnJKMemoNasi.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKMemoNasi.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKMemoNasi.TabIndex = 32
 		Me.btnJKMemoNasi.Text = "メモなし"
 		'
@@ -852,7 +852,7 @@ Partial Public Class frmMain
 		Me.btnJKMemoAri.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKMemoAri.Location = New System.Drawing.Point(40, 200)
 		Me.btnJKMemoAri.Name = "btnJKMemoAri"
-		Me.btnJKMemoAri.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKMemoAri.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKMemoAri.TabIndex = 31
 		Me.btnJKMemoAri.Text = "メモあり"
 		'
@@ -873,7 +873,7 @@ Partial Public Class frmMain
 		Me.btnJKKaitouNasi.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKaitouNasi.Location = New System.Drawing.Point(120, 168)
 		Me.btnJKKaitouNasi.Name = "btnJKKaitouNasi"
-		Me.btnJKKaitouNasi.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKKaitouNasi.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKKaitouNasi.TabIndex = 26
 		Me.btnJKKaitouNasi.Text = "解答なし"
 		'
@@ -885,7 +885,7 @@ Partial Public Class frmMain
 		Me.btnJKKaitouAri.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKaitouAri.Location = New System.Drawing.Point(40, 168)
 		Me.btnJKKaitouAri.Name = "btnJKKaitouAri"
-		Me.btnJKKaitouAri.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKKaitouAri.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKKaitouAri.TabIndex = 25
 		Me.btnJKKaitouAri.Text = "解答あり"
 		'
@@ -906,7 +906,7 @@ Partial Public Class frmMain
 		Me.btnJKHensyuNasi.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKHensyuNasi.Location = New System.Drawing.Point(120, 136)
 		Me.btnJKHensyuNasi.Name = "btnJKHensyuNasi"
-		Me.btnJKHensyuNasi.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKHensyuNasi.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKHensyuNasi.TabIndex = 23
 		Me.btnJKHensyuNasi.Text = "編集なし"
 		'
@@ -918,8 +918,8 @@ Partial Public Class frmMain
 		Me.btnJKHensyuAri.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKHensyuAri.Location = New System.Drawing.Point(40, 136)
 		Me.btnJKHensyuAri.Name = "btnJKHensyuAri"
-		Me.btnJKHensyuAri.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
-		Me.btnJKHensyuAri.TabIndex = pv_ciColumnDaimonID
+		Me.btnJKHensyuAri.Size = New System.Drawing.Size(72, 20)
+		Me.btnJKHensyuAri.TabIndex = 22
 		Me.btnJKHensyuAri.Text = "編集あり"
 		'
 		'Label36
@@ -928,7 +928,7 @@ Partial Public Class frmMain
 		Me.Label36.Location = New System.Drawing.Point(8, 136)
 		Me.Label36.Name = "Label36"
 		Me.Label36.Size = New System.Drawing.Size(32, 32)
-		Me.Label36.TabIndex = pv_ciColumnFileID
+		Me.Label36.TabIndex = 21
 		Me.Label36.Text = "編集有無"
 		'
 		'btnJKKousyuCenter
@@ -939,8 +939,8 @@ Partial Public Class frmMain
 		Me.btnJKKousyuCenter.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKousyuCenter.Location = New System.Drawing.Point(120, 88)
 		Me.btnJKKousyuCenter.Name = "btnJKKousyuCenter"
-		Me.btnJKKousyuCenter.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
-		Me.btnJKKousyuCenter.TabIndex = pv_ciMaxDispCol
+		Me.btnJKKousyuCenter.Size = New System.Drawing.Size(72, 20)
+		Me.btnJKKousyuCenter.TabIndex = 20
 		Me.btnJKKousyuCenter.Text = "センター"
 		'
 		'btnJKKousyuKokuritu
@@ -951,7 +951,7 @@ Partial Public Class frmMain
 		Me.btnJKKousyuKokuritu.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKousyuKokuritu.Location = New System.Drawing.Point(40, 108)
 		Me.btnJKKousyuKokuritu.Name = "btnJKKousyuKokuritu"
-		Me.btnJKKousyuKokuritu.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKKousyuKokuritu.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKKousyuKokuritu.TabIndex = 19
 		Me.btnJKKousyuKokuritu.Text = "国立"
 		'
@@ -963,7 +963,7 @@ Partial Public Class frmMain
 		Me.btnJKKousyuSiritu.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKousyuSiritu.Location = New System.Drawing.Point(40, 88)
 		Me.btnJKKousyuSiritu.Name = "btnJKKousyuSiritu"
-		Me.btnJKKousyuSiritu.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKKousyuSiritu.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKKousyuSiritu.TabIndex = 18
 		Me.btnJKKousyuSiritu.Text = "私立"
 		'
@@ -984,7 +984,7 @@ Partial Public Class frmMain
 		Me.btnJKNendo2001.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKNendo2001.Location = New System.Drawing.Point(120, 16)
 		Me.btnJKNendo2001.Name = "btnJKNendo2001"
-		Me.btnJKNendo2001.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKNendo2001.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKNendo2001.TabIndex = 16
 		Me.btnJKNendo2001.Text = "2001年"
 		'
@@ -996,7 +996,7 @@ Partial Public Class frmMain
 		Me.btnJKNendo2002.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKNendo2002.Location = New System.Drawing.Point(40, 56)
 		Me.btnJKNendo2002.Name = "btnJKNendo2002"
-		Me.btnJKNendo2002.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKNendo2002.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKNendo2002.TabIndex = 15
 		Me.btnJKNendo2002.Text = "2002年"
 		'
@@ -1008,7 +1008,7 @@ Partial Public Class frmMain
 		Me.btnJKNendo2003.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKNendo2003.Location = New System.Drawing.Point(40, 36)
 		Me.btnJKNendo2003.Name = "btnJKNendo2003"
-		Me.btnJKNendo2003.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKNendo2003.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKNendo2003.TabIndex = 14
 		Me.btnJKNendo2003.Text = "2003年"
 		'
@@ -1029,7 +1029,7 @@ Partial Public Class frmMain
 		Me.btnJKNendo2004.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKNendo2004.Location = New System.Drawing.Point(40, 16)
 		Me.btnJKNendo2004.Name = "btnJKNendo2004"
-		Me.btnJKNendo2004.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKNendo2004.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKNendo2004.TabIndex = 12
 		Me.btnJKNendo2004.Text = "2004年"
 		'
@@ -1052,7 +1052,7 @@ Partial Public Class frmMain
 		Me.btnJKMondaiNaiyou.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKMondaiNaiyou.Location = New System.Drawing.Point(128, 216)
 		Me.btnJKMondaiNaiyou.Name = "btnJKMondaiNaiyou"
-		Me.btnJKMondaiNaiyou.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKMondaiNaiyou.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKMondaiNaiyou.TabIndex = 33
 		Me.btnJKMondaiNaiyou.Text = "実行"
 		'
@@ -1060,7 +1060,7 @@ Partial Public Class frmMain
 		'
 		Me.cmbJKSyoubunrui.Location = New System.Drawing.Point(8, 192)
 		Me.cmbJKSyoubunrui.Name = "cmbJKSyoubunrui"
-		Me.cmbJKSyoubunrui.Size = New System.Drawing.Size(192, pv_ciMaxDispCol)
+		Me.cmbJKSyoubunrui.Size = New System.Drawing.Size(192, 20)
 		Me.cmbJKSyoubunrui.TabIndex = 19
 		'
 		'lblSyoubunrui
@@ -1076,7 +1076,7 @@ Partial Public Class frmMain
 		'
 		Me.cmbJKCyubunrui.Location = New System.Drawing.Point(8, 152)
 		Me.cmbJKCyubunrui.Name = "cmbJKCyubunrui"
-		Me.cmbJKCyubunrui.Size = New System.Drawing.Size(192, pv_ciMaxDispCol)
+		Me.cmbJKCyubunrui.Size = New System.Drawing.Size(192, 20)
 		Me.cmbJKCyubunrui.TabIndex = 17
 		'
 		'lblCyubunrui
@@ -1092,7 +1092,7 @@ Partial Public Class frmMain
 		'
 		Me.cmbJKDaibunrui.Location = New System.Drawing.Point(8, 112)
 		Me.cmbJKDaibunrui.Name = "cmbJKDaibunrui"
-		Me.cmbJKDaibunrui.Size = New System.Drawing.Size(192, pv_ciMaxDispCol)
+		Me.cmbJKDaibunrui.Size = New System.Drawing.Size(192, 20)
 		Me.cmbJKDaibunrui.TabIndex = 15
 		'
 		'lblDaibunrui
@@ -1192,7 +1192,7 @@ Partial Public Class frmMain
 		Me.btnJKGakubu.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKGakubu.Location = New System.Drawing.Point(104, 112)
 		Me.btnJKGakubu.Name = "btnJKGakubu"
-		Me.btnJKGakubu.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKGakubu.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKGakubu.TabIndex = 34
 		Me.btnJKGakubu.Text = "実行"
 		'
@@ -1200,7 +1200,7 @@ Partial Public Class frmMain
 		'
 		Me.cmbJKBunya.Location = New System.Drawing.Point(24, 80)
 		Me.cmbJKBunya.Name = "cmbJKBunya"
-		Me.cmbJKBunya.Size = New System.Drawing.Size(112, pv_ciMaxDispCol)
+		Me.cmbJKBunya.Size = New System.Drawing.Size(112, 20)
 		Me.cmbJKBunya.TabIndex = 18
 		'
 		'Label49
@@ -1216,7 +1216,7 @@ Partial Public Class frmMain
 		'
 		Me.cmbJKKeitou.Location = New System.Drawing.Point(24, 40)
 		Me.cmbJKKeitou.Name = "cmbJKKeitou"
-		Me.cmbJKKeitou.Size = New System.Drawing.Size(112, pv_ciMaxDispCol)
+		Me.cmbJKKeitou.Size = New System.Drawing.Size(112, 20)
 		Me.cmbJKKeitou.TabIndex = 16
 		'
 		'Label48
@@ -1244,7 +1244,7 @@ Partial Public Class frmMain
 		Me.Label44.ForeColor = System.Drawing.Color.White
 		Me.Label44.Location = New System.Drawing.Point(88, 48)
 		Me.Label44.Name = "Label44"
-		Me.Label44.Size = New System.Drawing.Size(pv_ciMaxDispCol, 16)
+		Me.Label44.Size = New System.Drawing.Size(20, 16)
 		Me.Label44.TabIndex = 18
 		Me.Label44.Text = "→"
 		'
@@ -1252,14 +1252,14 @@ Partial Public Class frmMain
 		'
 		Me.cmbJKKana.Location = New System.Drawing.Point(112, 40)
 		Me.cmbJKKana.Name = "cmbJKKana"
-		Me.cmbJKKana.Size = New System.Drawing.Size(44, pv_ciMaxDispCol)
+		Me.cmbJKKana.Size = New System.Drawing.Size(44, 20)
 		Me.cmbJKKana.TabIndex = 17
 		'
 		'cmbJKKanaGyou
 		'
 		Me.cmbJKKanaGyou.Location = New System.Drawing.Point(16, 40)
 		Me.cmbJKKanaGyou.Name = "cmbJKKanaGyou"
-		Me.cmbJKKanaGyou.Size = New System.Drawing.Size(64, pv_ciMaxDispCol)
+		Me.cmbJKKanaGyou.Size = New System.Drawing.Size(64, 20)
 		Me.cmbJKKanaGyou.TabIndex = 16
 		'
 		'Label43
@@ -1279,7 +1279,7 @@ Partial Public Class frmMain
 		Me.btnJKDaigaku.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKDaigaku.Location = New System.Drawing.Point(80, 72)
 		Me.btnJKDaigaku.Name = "btnJKDaigaku"
-		Me.btnJKDaigaku.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
+		Me.btnJKDaigaku.Size = New System.Drawing.Size(72, 20)
 		Me.btnJKDaigaku.TabIndex = 14
 		Me.btnJKDaigaku.Text = "実行"
 		'
@@ -1302,7 +1302,7 @@ Partial Public Class frmMain
 		Me.btnJKKaitouSentaku.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKaitouSentaku.Location = New System.Drawing.Point(48, 160)
 		Me.btnJKKaitouSentaku.Name = "btnJKKaitouSentaku"
-		Me.btnJKKaitouSentaku.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKKaitouSentaku.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKKaitouSentaku.TabIndex = 39
 		Me.btnJKKaitouSentaku.Text = "選択"
 		'
@@ -1314,7 +1314,7 @@ Partial Public Class frmMain
 		Me.btnJKKaitouRonjutu.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKaitouRonjutu.Location = New System.Drawing.Point(48, 128)
 		Me.btnJKKaitouRonjutu.Name = "btnJKKaitouRonjutu"
-		Me.btnJKKaitouRonjutu.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKKaitouRonjutu.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKKaitouRonjutu.TabIndex = 38
 		Me.btnJKKaitouRonjutu.Text = "論述"
 		'
@@ -1326,7 +1326,7 @@ Partial Public Class frmMain
 		Me.btnJKKaitouAnaume.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKaitouAnaume.Location = New System.Drawing.Point(48, 96)
 		Me.btnJKKaitouAnaume.Name = "btnJKKaitouAnaume"
-		Me.btnJKKaitouAnaume.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKKaitouAnaume.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKKaitouAnaume.TabIndex = 37
 		Me.btnJKKaitouAnaume.Text = "穴埋め"
 		'
@@ -1338,7 +1338,7 @@ Partial Public Class frmMain
 		Me.btnJKKaitouMark.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKaitouMark.Location = New System.Drawing.Point(48, 64)
 		Me.btnJKKaitouMark.Name = "btnJKKaitouMark"
-		Me.btnJKKaitouMark.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKKaitouMark.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKKaitouMark.TabIndex = 36
 		Me.btnJKKaitouMark.Text = "マーク"
 		'
@@ -1350,7 +1350,7 @@ Partial Public Class frmMain
 		Me.btnJKKaitouKijutu.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKaitouKijutu.Location = New System.Drawing.Point(48, 32)
 		Me.btnJKKaitouKijutu.Name = "btnJKKaitouKijutu"
-		Me.btnJKKaitouKijutu.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKKaitouKijutu.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKKaitouKijutu.TabIndex = 35
 		Me.btnJKKaitouKijutu.Text = "記述"
 		'
@@ -1373,7 +1373,7 @@ Partial Public Class frmMain
 		Me.btnJKNanidoVDifficult.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKNanidoVDifficult.Location = New System.Drawing.Point(72, 160)
 		Me.btnJKNanidoVDifficult.Name = "btnJKNanidoVDifficult"
-		Me.btnJKNanidoVDifficult.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKNanidoVDifficult.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKNanidoVDifficult.TabIndex = 41
 		Me.btnJKNanidoVDifficult.Text = "難しい"
 		'
@@ -1385,7 +1385,7 @@ Partial Public Class frmMain
 		Me.btnJKNanidoDifficult.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKNanidoDifficult.Location = New System.Drawing.Point(72, 112)
 		Me.btnJKNanidoDifficult.Name = "btnJKNanidoDifficult"
-		Me.btnJKNanidoDifficult.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKNanidoDifficult.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKNanidoDifficult.TabIndex = 40
 		Me.btnJKNanidoDifficult.Text = "やや難しい"
 		'
@@ -1397,7 +1397,7 @@ Partial Public Class frmMain
 		Me.btnNanidoNormal.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnNanidoNormal.Location = New System.Drawing.Point(72, 64)
 		Me.btnNanidoNormal.Name = "btnNanidoNormal"
-		Me.btnNanidoNormal.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnNanidoNormal.Size = New System.Drawing.Size(80, 20)
 		Me.btnNanidoNormal.TabIndex = 39
 		Me.btnNanidoNormal.Text = "普通"
 		'
@@ -1419,7 +1419,7 @@ Partial Public Class frmMain
 		Me.btnNanidoEasy.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnNanidoEasy.Location = New System.Drawing.Point(72, 16)
 		Me.btnNanidoEasy.Name = "btnNanidoEasy"
-		Me.btnNanidoEasy.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnNanidoEasy.Size = New System.Drawing.Size(80, 20)
 		Me.btnNanidoEasy.TabIndex = 37
 		Me.btnNanidoEasy.Text = "やさしい"
 		'
@@ -1442,22 +1442,22 @@ Partial Public Class frmMain
 		Me.btnTiiki.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnTiiki.Location = New System.Drawing.Point(80, 160)
 		Me.btnTiiki.Name = "btnTiiki"
-		Me.btnTiiki.Size = New System.Drawing.Size(72, pv_ciMaxDispCol)
-		Me.btnTiiki.TabIndex = pv_ciMaxDispCol
+		Me.btnTiiki.Size = New System.Drawing.Size(72, 20)
+		Me.btnTiiki.TabIndex = 20
 		Me.btnTiiki.Text = "実行"
 		'
 		'cmbJKTodoufuken
 		'
 		Me.cmbJKTodoufuken.Location = New System.Drawing.Point(24, 112)
 		Me.cmbJKTodoufuken.Name = "cmbJKTodoufuken"
-		Me.cmbJKTodoufuken.Size = New System.Drawing.Size(104, pv_ciMaxDispCol)
+		Me.cmbJKTodoufuken.Size = New System.Drawing.Size(104, 20)
 		Me.cmbJKTodoufuken.TabIndex = 19
 		'
 		'cmbJKchiiki
 		'
 		Me.cmbJKchiiki.Location = New System.Drawing.Point(24, 40)
 		Me.cmbJKchiiki.Name = "cmbJKchiiki"
-		Me.cmbJKchiiki.Size = New System.Drawing.Size(104, pv_ciMaxDispCol)
+		Me.cmbJKchiiki.Size = New System.Drawing.Size(104, 20)
 		Me.cmbJKchiiki.TabIndex = 18
 		'
 		'Label47
@@ -1497,7 +1497,7 @@ Partial Public Class frmMain
 		Me.btnJKKouki.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKKouki.Location = New System.Drawing.Point(112, 128)
 		Me.btnJKKouki.Name = "btnJKKouki"
-		Me.btnJKKouki.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKKouki.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKKouki.TabIndex = 47
 		Me.btnJKKouki.Text = "後期"
 		'
@@ -1509,7 +1509,7 @@ Partial Public Class frmMain
 		Me.btnJKZenki.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKZenki.Location = New System.Drawing.Point(112, 104)
 		Me.btnJKZenki.Name = "btnJKZenki"
-		Me.btnJKZenki.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKZenki.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKZenki.TabIndex = 46
 		Me.btnJKZenki.Text = "前期"
 		'
@@ -1521,7 +1521,7 @@ Partial Public Class frmMain
 		Me.btnJK_C.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJK_C.Location = New System.Drawing.Point(24, 152)
 		Me.btnJK_C.Name = "btnJK_C"
-		Me.btnJK_C.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJK_C.Size = New System.Drawing.Size(80, 20)
 		Me.btnJK_C.TabIndex = 45
 		Me.btnJK_C.Text = "Ｃ"
 		'
@@ -1533,7 +1533,7 @@ Partial Public Class frmMain
 		Me.btnJK_B.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJK_B.Location = New System.Drawing.Point(24, 128)
 		Me.btnJK_B.Name = "btnJK_B"
-		Me.btnJK_B.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJK_B.Size = New System.Drawing.Size(80, 20)
 		Me.btnJK_B.TabIndex = 44
 		Me.btnJK_B.Text = "Ｂ"
 		'
@@ -1545,7 +1545,7 @@ Partial Public Class frmMain
 		Me.btnJK_A.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJK_A.Location = New System.Drawing.Point(24, 104)
 		Me.btnJK_A.Name = "btnJK_A"
-		Me.btnJK_A.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJK_A.Size = New System.Drawing.Size(80, 20)
 		Me.btnJK_A.TabIndex = 43
 		Me.btnJK_A.Text = "Ａ"
 		'
@@ -1566,7 +1566,7 @@ Partial Public Class frmMain
 		Me.btnJKMar.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKMar.Location = New System.Drawing.Point(112, 32)
 		Me.btnJKMar.Name = "btnJKMar"
-		Me.btnJKMar.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKMar.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKMar.TabIndex = 41
 		Me.btnJKMar.Text = "３月"
 		'
@@ -1578,7 +1578,7 @@ Partial Public Class frmMain
 		Me.btnJKFeb.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKFeb.Location = New System.Drawing.Point(24, 56)
 		Me.btnJKFeb.Name = "btnJKFeb"
-		Me.btnJKFeb.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKFeb.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKFeb.TabIndex = 40
 		Me.btnJKFeb.Text = "２月"
 		'
@@ -1599,7 +1599,7 @@ Partial Public Class frmMain
 		Me.btnJKJan.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnJKJan.Location = New System.Drawing.Point(24, 32)
 		Me.btnJKJan.Name = "btnJKJan"
-		Me.btnJKJan.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnJKJan.Size = New System.Drawing.Size(80, 20)
 		Me.btnJKJan.TabIndex = 38
 		Me.btnJKJan.Text = "１月"
 		'
@@ -1951,7 +1951,7 @@ Partial Public Class frmMain
 		Me.btnDispPDF.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnDispPDF.Location = New System.Drawing.Point(42, 0)
 		Me.btnDispPDF.Name = "btnDispPDF"
-		Me.btnDispPDF.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnDispPDF.Size = New System.Drawing.Size(80, 20)
 		Me.btnDispPDF.TabIndex = 6
 		'
 		'btnDispText
@@ -1963,7 +1963,7 @@ Partial Public Class frmMain
 		Me.btnDispText.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnDispText.Location = New System.Drawing.Point(122, 0)
 		Me.btnDispText.Name = "btnDispText"
-		Me.btnDispText.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnDispText.Size = New System.Drawing.Size(80, 20)
 		Me.btnDispText.TabIndex = 5
 		'
 		'btnDispWpApp
@@ -1975,7 +1975,7 @@ Partial Public Class frmMain
 		Me.btnDispWpApp.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnDispWpApp.Location = New System.Drawing.Point(202, 0)
 		Me.btnDispWpApp.Name = "btnDispWpApp"
-		Me.btnDispWpApp.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnDispWpApp.Size = New System.Drawing.Size(80, 20)
 		Me.btnDispWpApp.TabIndex = 4
 		'
 		'btnDispWpAppAll
@@ -1987,7 +1987,7 @@ Partial Public Class frmMain
 		Me.btnDispWpAppAll.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnDispWpAppAll.Location = New System.Drawing.Point(282, 0)
 		Me.btnDispWpAppAll.Name = "btnDispWpAppAll"
-		Me.btnDispWpAppAll.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnDispWpAppAll.Size = New System.Drawing.Size(80, 20)
 		Me.btnDispWpAppAll.TabIndex = 3
 		'
 		'PanelRightRight
@@ -2007,9 +2007,9 @@ Partial Public Class frmMain
 		Me.btnPreViewAriaControl2.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnPreViewAriaControl2.Image = CType(resources.GetObject("btnPreViewAriaControl2.Image"), System.Drawing.Image)
 		Me.btnPreViewAriaControl2.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
-		Me.btnPreViewAriaControl2.Location = New System.Drawing.Point(0, pv_ciMaxDispCol)
+		Me.btnPreViewAriaControl2.Location = New System.Drawing.Point(0, 20)
 		Me.btnPreViewAriaControl2.Name = "btnPreViewAriaControl2"
-		Me.btnPreViewAriaControl2.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.btnPreViewAriaControl2.Size = New System.Drawing.Size(20, 20)
 		Me.btnPreViewAriaControl2.TabIndex = 2
 		Me.btnPreViewAriaControl2.Text = "□"
 		'
@@ -2022,7 +2022,7 @@ Partial Public Class frmMain
 		Me.btnPreViewAriaControl.ImageAlign = System.Drawing.ContentAlignment.MiddleRight
 		Me.btnPreViewAriaControl.Location = New System.Drawing.Point(0, 0)
 		Me.btnPreViewAriaControl.Name = "btnPreViewAriaControl"
-		Me.btnPreViewAriaControl.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.btnPreViewAriaControl.Size = New System.Drawing.Size(20, 20)
 		Me.btnPreViewAriaControl.TabIndex = 1
 		Me.btnPreViewAriaControl.Text = "＿"
 		'
@@ -2127,7 +2127,7 @@ Partial Public Class frmMain
 		Me.btnUp.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnUp.Location = New System.Drawing.Point(196, 0)
 		Me.btnUp.Name = "btnUp"
-		Me.btnUp.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.btnUp.Size = New System.Drawing.Size(20, 20)
 		Me.btnUp.TabIndex = 8
 		'
 		'btnDown
@@ -2139,7 +2139,7 @@ Partial Public Class frmMain
 		Me.btnDown.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnDown.Location = New System.Drawing.Point(216, 0)
 		Me.btnDown.Name = "btnDown"
-		Me.btnDown.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.btnDown.Size = New System.Drawing.Size(20, 20)
 		Me.btnDown.TabIndex = 7
 		'
 		'btnMakeTest
@@ -2151,7 +2151,7 @@ Partial Public Class frmMain
 		Me.btnMakeTest.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnMakeTest.Location = New System.Drawing.Point(236, 0)
 		Me.btnMakeTest.Name = "btnMakeTest"
-		Me.btnMakeTest.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnMakeTest.Size = New System.Drawing.Size(80, 20)
 		Me.btnMakeTest.TabIndex = 6
 		'
 		'btnClearAll
@@ -2163,7 +2163,7 @@ Partial Public Class frmMain
 		Me.btnClearAll.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnClearAll.Location = New System.Drawing.Point(316, 0)
 		Me.btnClearAll.Name = "btnClearAll"
-		Me.btnClearAll.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnClearAll.Size = New System.Drawing.Size(80, 20)
 		Me.btnClearAll.TabIndex = 5
 		'
 		'txtDummy
@@ -2259,7 +2259,7 @@ Partial Public Class frmMain
 		Me.lblMaxRecCount.Dock = System.Windows.Forms.DockStyle.Left
 		Me.lblMaxRecCount.Location = New System.Drawing.Point(180, 0)
 		Me.lblMaxRecCount.Name = "lblMaxRecCount"
-		Me.lblMaxRecCount.Size = New System.Drawing.Size(48, pv_ciMaxDispCol)
+		Me.lblMaxRecCount.Size = New System.Drawing.Size(48, 20)
 		Me.lblMaxRecCount.TabIndex = 6
 		Me.lblMaxRecCount.Text = "14000"
 		Me.lblMaxRecCount.TextAlign = System.Drawing.ContentAlignment.BottomLeft
@@ -2269,7 +2269,7 @@ Partial Public Class frmMain
 		Me.Label1.Dock = System.Windows.Forms.DockStyle.Left
 		Me.Label1.Location = New System.Drawing.Point(160, 0)
 		Me.Label1.Name = "Label1"
-		Me.Label1.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.Label1.Size = New System.Drawing.Size(20, 20)
 		Me.Label1.TabIndex = 5
 		Me.Label1.Text = " / "
 		Me.Label1.TextAlign = System.Drawing.ContentAlignment.BottomCenter
@@ -2281,7 +2281,7 @@ Partial Public Class frmMain
 		Me.btnLast.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnLast.Location = New System.Drawing.Point(135, 0)
 		Me.btnLast.Name = "btnLast"
-		Me.btnLast.Size = New System.Drawing.Size(25, pv_ciMaxDispCol)
+		Me.btnLast.Size = New System.Drawing.Size(25, 20)
 		Me.btnLast.TabIndex = 4
 		Me.btnLast.Text = ">>"
 		'
@@ -2292,7 +2292,7 @@ Partial Public Class frmMain
 		Me.btnNext.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnNext.Location = New System.Drawing.Point(110, 0)
 		Me.btnNext.Name = "btnNext"
-		Me.btnNext.Size = New System.Drawing.Size(25, pv_ciMaxDispCol)
+		Me.btnNext.Size = New System.Drawing.Size(25, 20)
 		Me.btnNext.TabIndex = 3
 		Me.btnNext.Text = ">"
 		'
@@ -2314,7 +2314,7 @@ Partial Public Class frmMain
 		Me.btnMovePre.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnMovePre.Location = New System.Drawing.Point(25, 0)
 		Me.btnMovePre.Name = "btnMovePre"
-		Me.btnMovePre.Size = New System.Drawing.Size(25, pv_ciMaxDispCol)
+		Me.btnMovePre.Size = New System.Drawing.Size(25, 20)
 		Me.btnMovePre.TabIndex = 1
 		Me.btnMovePre.Text = "<"
 		'
@@ -2325,7 +2325,7 @@ Partial Public Class frmMain
 		Me.btnMoveFirst.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
 		Me.btnMoveFirst.Location = New System.Drawing.Point(0, 0)
 		Me.btnMoveFirst.Name = "btnMoveFirst"
-		Me.btnMoveFirst.Size = New System.Drawing.Size(25, pv_ciMaxDispCol)
+		Me.btnMoveFirst.Size = New System.Drawing.Size(25, 20)
 		Me.btnMoveFirst.TabIndex = 0
 		Me.btnMoveFirst.Text = "<<"
 		'
@@ -2360,7 +2360,7 @@ Partial Public Class frmMain
 		Me.btnPutTray.ForeColor = System.Drawing.Color.Black
 		Me.btnPutTray.Location = New System.Drawing.Point(156, 0)
 		Me.btnPutTray.Name = "btnPutTray"
-		Me.btnPutTray.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnPutTray.Size = New System.Drawing.Size(80, 20)
 		Me.btnPutTray.TabIndex = 5
 		'
 		'btnAllChecked
@@ -2372,7 +2372,7 @@ Partial Public Class frmMain
 		Me.btnAllChecked.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnAllChecked.Location = New System.Drawing.Point(236, 0)
 		Me.btnAllChecked.Name = "btnAllChecked"
-		Me.btnAllChecked.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnAllChecked.Size = New System.Drawing.Size(80, 20)
 		Me.btnAllChecked.TabIndex = 4
 		'
 		'btnAllUnChecked
@@ -2384,7 +2384,7 @@ Partial Public Class frmMain
 		Me.btnAllUnChecked.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnAllUnChecked.Location = New System.Drawing.Point(316, 0)
 		Me.btnAllUnChecked.Name = "btnAllUnChecked"
-		Me.btnAllUnChecked.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnAllUnChecked.Size = New System.Drawing.Size(80, 20)
 		Me.btnAllUnChecked.TabIndex = 3
 		'
 		'Panel1
@@ -2418,7 +2418,7 @@ Partial Public Class frmMain
 		Me.btnBackJoken.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnBackJoken.Location = New System.Drawing.Point(276, 0)
 		Me.btnBackJoken.Name = "btnBackJoken"
-		Me.btnBackJoken.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.btnBackJoken.Size = New System.Drawing.Size(20, 20)
 		Me.btnBackJoken.TabIndex = 6
 		'
 		'btnForwardJoken
@@ -2430,7 +2430,7 @@ Partial Public Class frmMain
 		Me.btnForwardJoken.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnForwardJoken.Location = New System.Drawing.Point(296, 0)
 		Me.btnForwardJoken.Name = "btnForwardJoken"
-		Me.btnForwardJoken.Size = New System.Drawing.Size(pv_ciMaxDispCol, pv_ciMaxDispCol)
+		Me.btnForwardJoken.Size = New System.Drawing.Size(20, 20)
 		Me.btnForwardJoken.TabIndex = 5
 		'
 		'btnClearJoken
@@ -2442,7 +2442,7 @@ Partial Public Class frmMain
 		Me.btnClearJoken.FlatStyle = System.Windows.Forms.FlatStyle.Popup
 		Me.btnClearJoken.Location = New System.Drawing.Point(316, 0)
 		Me.btnClearJoken.Name = "btnClearJoken"
-		Me.btnClearJoken.Size = New System.Drawing.Size(80, pv_ciMaxDispCol)
+		Me.btnClearJoken.Size = New System.Drawing.Size(80, 20)
 		Me.btnClearJoken.TabIndex = 4
 		'
 		'lvSiborikomi
@@ -2452,10 +2452,10 @@ Partial Public Class frmMain
 		Me.lvSiborikomi.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5, Me.ColumnHeader6, Me.ColumnHeader7, Me.ColumnHeader8, Me.ColumnHeader9, Me.ColumnHeader10, Me.ColumnHeader11, Me.ColumnHeader12})
 		Me.lvSiborikomi.Cursor = System.Windows.Forms.Cursors.Hand
 		Me.lvSiborikomi.Dock = System.Windows.Forms.DockStyle.Bottom
-		Me.lvSiborikomi.Location = New System.Drawing.Point(0, pv_ciMaxDispCol)
+		Me.lvSiborikomi.Location = New System.Drawing.Point(0, 20)
 		Me.lvSiborikomi.Name = "lvSiborikomi"
 		Me.lvSiborikomi.Scrollable = False
-		Me.lvSiborikomi.Size = New System.Drawing.Size(396, pv_ciMaxDispCol)
+		Me.lvSiborikomi.Size = New System.Drawing.Size(396, 20)
 		Me.lvSiborikomi.TabIndex = 3
 		Me.lvSiborikomi.View = System.Windows.Forms.View.SmallIcon
 		'

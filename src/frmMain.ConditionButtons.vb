@@ -103,7 +103,7 @@ Partial Public Class frmMain
 
         ' Here the click sound plays even when the label is already listed. JKNendo then plays it
         ' a second time when it runs.
-        Call mdlCommon.Sound("Click4.wav")
+        Call mdlCommon.Sound(pb_csSound_Kensaku)
         If Siborikomi_Search(">" & strBuf) = True Then
             Exit Sub
         End If
@@ -200,7 +200,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             ' MakeJokenNendo must run before GetRecords, which reads pb_sSql as just built.
@@ -306,15 +306,14 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Integer overload: filters by exam type. A Boolean argument selects the other JKKousyu
-    ''' overload instead.
+    ''' Filters by exam type.
     ''' </summary>
     Private Function JKKousyu(ByVal iKousyuCode As Integer) As Integer
         Dim iRtn As Integer
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             Call mdlCommon.MakeJokenKousyu(iKousyuCode)
@@ -349,9 +348,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        ' True is a Boolean, so this binds to JKKousyu(Boolean), the edit-status filter, not the
-        ' exam-type filter. Passing an Integer here would switch to the exam-type filter.
-        idx = JKKousyu(True)
+        idx = JKHensyu(True)
         If idx <> 0 Then
             SetSiborikomi_Add(">" & strBuf)
         Else
@@ -369,7 +366,7 @@ Partial Public Class frmMain
             Exit Sub
         End If
 
-        idx = JKKousyu(False)
+        idx = JKHensyu(False)
         If idx <> 0 Then
             SetSiborikomi_Add(">" & strBuf)
         Else
@@ -378,14 +375,14 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Boolean overload: filters on edit status through MakeJokenHensyuUmu. An exception returns 0.
+    ''' Filters on edit status through MakeJokenHensyuUmu. An exception returns 0.
     ''' </summary>
-    Private Function JKKousyu(ByVal bUmu As Boolean) As Integer
+    Private Function JKHensyu(ByVal bUmu As Boolean) As Integer
         Dim iRtn As Integer
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             Call mdlCommon.MakeJokenHensyuUmu(bUmu)
@@ -454,7 +451,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             Call mdlCommon.MakeJokenKaitouUmu(bUmu)
@@ -521,7 +518,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             Call mdlCommon.MakeJokenMemoUmu(bUmu)
@@ -583,7 +580,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             ' The code table must be fetched before MakeJokenGakubu, which builds pb_sSql from it.
@@ -658,7 +655,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             tblBase = GetDataTable(GetBunruiCode(iCase))
@@ -719,7 +716,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             tblBase = GetDataTable(GetAiueoCode(bFlag))
@@ -844,7 +841,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             Call mdlCommon.MakeJokenKaitou(iKaihouCode)
@@ -950,7 +947,7 @@ Partial Public Class frmMain
 
         Try
             Call DelFocus()
-            Call mdlCommon.Sound("Click4.wav")
+            Call mdlCommon.Sound(pb_csSound_Kensaku)
 
             Cursor = Cursors.WaitCursor
             Call mdlCommon.MakeJokenNanido(iNanidoCode)

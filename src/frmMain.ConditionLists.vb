@@ -13,7 +13,7 @@ Partial Public Class frmMain
     Private Function JKChiiki(ByVal bFlag As Boolean) As Integer
         Try
             DelFocus()
-            Sound("Click4.wav")
+            Sound(pb_csSound_Kensaku)
 
             Me.Cursor = Cursors.WaitCursor
             Call MakeJokenChiiki(GetDataTable(GetPrefCode(bFlag)), bFlag)
@@ -81,7 +81,7 @@ Partial Public Class frmMain
     Private Function JKNittei(ByVal iNittei As Integer) As Integer
         Try
             DelFocus()
-            Sound("Click4.wav")
+            Sound(pb_csSound_Kensaku)
             Me.Cursor = Cursors.WaitCursor
             MakeJokenNittei(iNittei)
             JKNittei = GetRecords(dgResult, pb_sSql)
@@ -137,7 +137,7 @@ Partial Public Class frmMain
     Private Function JKHoushiki(ByVal sHoushiki As String) As Integer
         Try
             DelFocus()
-            Sound("Click4.wav")
+            Sound(pb_csSound_Kensaku)
             Me.Cursor = Cursors.WaitCursor
             MakeJokenHoushiki(sHoushiki)
             JKHoushiki = GetRecords(dgResult, pb_sSql)
@@ -182,7 +182,7 @@ Partial Public Class frmMain
     Private Function JKTerm(ByVal iTerm As Integer) As Integer
         Try
             DelFocus()
-            Sound("Click4.wav")
+            Sound(pb_csSound_Kensaku)
 
             Me.Cursor = Cursors.WaitCursor
             Call MakeJokenTerm(iTerm)
@@ -654,7 +654,7 @@ Partial Public Class frmMain
 #Region "コンテキストメニューが生成されているコントロールの処理"
     Private Sub conMenuResult_TrayIn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuResult_TrayIn.Click
         Try
-            Call Sound("Type.wav")
+            Call Sound(pb_csSound_BtnClick)
             ' Column 8 holds the edit marker. Only rows equal to pv_sHensyu_Exist may enter the
             ' tray.
             If GetStringFromDataGrid(dgResult, CInt(pv_sDropDownRow), 8) <> pv_sHensyu_Exist Then 'トレイイン

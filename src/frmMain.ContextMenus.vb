@@ -14,7 +14,7 @@ Partial Public Class frmMain
 
         ' The click sound plays before the row check, so it is heard even when the grid is empty
         ' and nothing is exported.
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
 
         ' Export runs only when the grid has at least one row; an empty grid does nothing. Every
         ' export handler below uses the same guard.
@@ -27,7 +27,7 @@ Partial Public Class frmMain
     '排出記録のテキストファイルを出力する
     Private Sub conMenuResult_Text_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuResult_Text.Click
 
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
 
         If GetMaxRow(dgResult) > 0 Then
             DispTxtFile(dgResult)
@@ -37,7 +37,7 @@ Partial Public Class frmMain
     '排出記録のＷｏｒｄファイルを出力する（単票）
     Private Sub conMenuResult_WpTan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuResult_WpTan.Click
 
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgResult) > 0 Then
             ' False writes one sheet per record; True, as in the bulk handler, writes all records
             ' together.
@@ -48,7 +48,7 @@ Partial Public Class frmMain
     '排出記録のＷｏｒｄファイルを出力する（一括印刷）
     Private Sub conMenuResult_WpAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuResult_WpAll.Click
 
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgResult) > 0 Then
             DispWpFile(True, dgResult)
         End If
@@ -65,7 +65,7 @@ Partial Public Class frmMain
     '引渡し待ちを印刷する（PDF)
     Private Sub conMenuTray_PDF_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuTray_PDF.Click
 
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
 
         If GetMaxRow(dgWel) > 0 Then
             DispFile("PDF", dgWel)
@@ -76,7 +76,7 @@ Partial Public Class frmMain
     '引渡し待ちを印刷する（テキスト）
     Private Sub conMenuTray_Text_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuTray_Text.Click
 
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
 
         If GetMaxRow(dgWel) > 0 Then
             DispTxtFile(dgWel)
@@ -87,7 +87,7 @@ Partial Public Class frmMain
     '引渡し待ちを印刷する（単票）
     Private Sub conMenuTray_WpTan_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuTray_WpTan.Click
 
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgWel) > 0 Then
             ' Same flag as for discharge records: False gives one sheet per load.
             DispWpFile(False, dgWel)
@@ -97,7 +97,7 @@ Partial Public Class frmMain
     '引渡し待ちを印刷する（一括混合印刷）
     Private Sub conMenuTray_WpAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles conMenuTray_WpAll.Click
 
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgWel) > 0 Then
             DispWpFile(True, dgWel)
         End If

@@ -158,28 +158,28 @@ Partial Public Class frmMain
 
 #Region " ボタン "
     Private Sub btnDispPDF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDispPDF.Click
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgResult) > 0 Then
             DispFile("PDF", dgResult)
         End If
     End Sub
 
     Private Sub btnDispText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDispText.Click
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgResult) > 0 Then
             DispTxtFile(dgResult)
         End If
     End Sub
 
     Private Sub btnDispWpApp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDispWpApp.Click
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgResult) > 0 Then
             DispWpFile(False, dgResult)
         End If
     End Sub
 
     Private Sub btnDispWpAppAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDispWpAppAll.Click
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         If GetMaxRow(dgResult) > 0 Then
             DispWpFile(True, dgResult)
         End If

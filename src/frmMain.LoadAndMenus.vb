@@ -126,7 +126,7 @@ Partial Public Class frmMain
                 initSetUP.ShowDialog()
             End If
             '1.3D追加
-            If pv_bInitSetUp_DEGUG = True Then
+            If pv_bInitSetUp_DEBUG = True Then
                 initSetUP.ShowDialog()
             End If
             frmStartUpWindow.Show()

@@ -17,7 +17,7 @@ Partial Public Class frmMain
     ''' </summary>
     Dim frmStartUpWindow As New frmStartUp
 
-    Dim pv_bInitSetUp_DEGUG As Boolean = False
+    Dim pv_bInitSetUp_DEBUG As Boolean = False
 
     Dim pv_bAllowDragDrop As Boolean = False
 

@@ -80,7 +80,7 @@ Partial Public Class frmMain
 
 
     Private Sub btnMakeTest_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnMakeTest.Click
-        Sound("Type.wav")
+        Sound(pb_csSound_BtnClick)
         OpenMakeTest()
     End Sub
 
@@ -149,7 +149,7 @@ Partial Public Class frmMain
         Dim yn As DialogResult
         Try
             DelFocus()
-            Sound("Click4.wav")
+            Sound(pb_csSound_Kensaku)
             yn = MessageBox.Show("トレイにある問題を削除しますか？", "確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If yn = DialogResult.No Then Exit Sub
             ' Clearing the tray means binding a new empty table with the same schema. Column 0

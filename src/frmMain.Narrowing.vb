@@ -62,7 +62,7 @@ Partial Public Class frmMain
 		Try
 			Call DelFocus()
 
-			Call Sound("Click4.wav")
+			Call Sound(pb_csSound_Kensaku)
 
 			Me.Cursor = Cursors.WaitCursor
 
@@ -141,7 +141,7 @@ Partial Public Class frmMain
 
 			Call DelFocus()
 
-			Call Sound("Click4.wav")
+			Call Sound(pb_csSound_Kensaku)
 
 			' 選択数が０の時はなにもしない
 			If pb_iSiborikomiSelectNum = 0 Then
@@ -199,7 +199,7 @@ Partial Public Class frmMain
 
 			Call DelFocus()
 
-			Call Sound("Click4.wav")
+			Call Sound(pb_csSound_Kensaku)
 
 			iCountAll = lvSiborikomi.Items.Count
 
@@ -390,7 +390,7 @@ Partial Public Class frmMain
 
 	Private Sub btnClearJoken_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnClearJoken.Click
 
-		Call Sound("Click4.wav")
+		Call Sound(pb_csSound_Kensaku)
 		Call ClearJoken()
 
 	End Sub
@@ -455,7 +455,7 @@ Partial Public Class frmMain
 		Try
 
 			Call DelFocus()
-			Call Sound("Click4.wav")
+			Call Sound(pb_csSound_Kensaku)
 
 
 			' Blank or whitespace-only input runs no search and saves no keyword.

@@ -42,7 +42,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub dgWel_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles dgWel.DragDrop
         Dim iResultRow As Integer
-        Dim iEIM_KousyuCode As Integer
+        Dim iYear As Integer
         Try
             If pv_sWhichFrom = "Result" Then
                 ' The drag data is the result row index passed as text by dgResult_MouseMove.
@@ -54,16 +54,16 @@ Partial Public Class frmMain
                             MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End If
-                iEIM_KousyuCode = CInt(dgResult.Item(iResultRow, 2))
-                ' Problem codes 2000 to 2004 map to sDataDir(0) to (4). An empty directory means
-                ' that year is not set up. And binds tighter than Or, so each code is paired with
-                ' its own directory. Other codes always pass.
+                iYear = CInt(dgResult.Item(iResultRow, 2))
+                ' Years 2000 to 2004 map to sDataDir(0) to (4). An empty directory means
+                ' that year is not set up. And binds tighter than Or, so each year is paired with
+                ' its own directory. Other years always pass.
                 If (CDbl(pv_sDropDownRow) >= 0) AndAlso _
-                   (iEIM_KousyuCode = 2000 And strctMySubject.sDataDir(0) = "" Or _
-                    iEIM_KousyuCode = 2001 And strctMySubject.sDataDir(1) = "" Or _
-                    iEIM_KousyuCode = 2002 And strctMySubject.sDataDir(2) = "" Or _
-                    iEIM_KousyuCode = 2003 And strctMySubject.sDataDir(3) = "" Or _
-                    iEIM_KousyuCode = 2004 And strctMySubject.sDataDir(4) = "") Then
+                   (iYear = 2000 And strctMySubject.sDataDir(0) = "" Or _
+                    iYear = 2001 And strctMySubject.sDataDir(1) = "" Or _
+                    iYear = 2002 And strctMySubject.sDataDir(2) = "" Or _
+                    iYear = 2003 And strctMySubject.sDataDir(3) = "" Or _
+                    iYear = 2004 And strctMySubject.sDataDir(4) = "") Then
                     MessageBox.Show("セットアップされていない年度のデータはトレイに入れることはできません", "エラー", _
                            MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
@@ -109,7 +109,7 @@ Partial Public Class frmMain
     '*------------------------------------------------
     Private Sub btnPutTray_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles btnPutTray.Click
-        Sound("Click4.wav")
+        Sound(pb_csSound_Kensaku)
         PutTray_All()
     End Sub
 
@@ -210,20 +210,20 @@ Partial Public Class frmMain
 
     Private Sub btnAllChecked_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles btnAllChecked.Click
-        Sound("Click4.wav")
+        Sound(pb_csSound_Kensaku)
         AllRowCheckControl(True)
     End Sub
 
     Private Sub btnAllUnChecked_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
     Handles btnAllUnChecked.Click
-        Sound("Click4.wav")
+        Sound(pb_csSound_Kensaku)
         AllRowCheckControl(False)
     End Sub
 
     Private Sub AllRowCheckControl(ByVal bFlg As Boolean)
         Dim i As Integer
         Dim iRows As Integer
-        Dim iEIM_KousyuCode As Integer
+        Dim iYear As Integer
         Dim dsResult As DataSet
         Dim dtResult As DataTable
         Try
@@ -237,14 +237,14 @@ Partial Public Class frmMain
             dgResult.Enabled = False
             For i = 0 To iRows - 1
                 ' Read from the table row that is written below: a header click sorts only the grid.
-                iEIM_KousyuCode = CInt(dtResult.Rows(i).Item(2))
+                iYear = CInt(dtResult.Rows(i).Item(2))
                 ' Only rows whose year has a data directory are ticked or unticked; other rows
                 ' keep their state. A value is written only when it differs from bFlg.
-                If (iEIM_KousyuCode = 2000 And strctMySubject.sDataDir(0) <> "" Or _
-                   iEIM_KousyuCode = 2001 And strctMySubject.sDataDir(1) <> "" Or _
-                   iEIM_KousyuCode = 2002 And strctMySubject.sDataDir(2) <> "" Or _
-                   iEIM_KousyuCode = 2003 And strctMySubject.sDataDir(3) <> "" Or _
-                   iEIM_KousyuCode = 2004 And strctMySubject.sDataDir(4) <> "") AndAlso _
+                If (iYear = 2000 And strctMySubject.sDataDir(0) <> "" Or _
+                   iYear = 2001 And strctMySubject.sDataDir(1) <> "" Or _
+                   iYear = 2002 And strctMySubject.sDataDir(2) <> "" Or _
+                   iYear = 2003 And strctMySubject.sDataDir(3) <> "" Or _
+                   iYear = 2004 And strctMySubject.sDataDir(4) <> "") AndAlso _
                    dtResult.Rows(i).Item(0) <> bFlg Then
                     dtResult.Rows(i).Item(0) = bFlg
                 End If
@@ -431,7 +431,7 @@ Partial Public Class frmMain
 
         Try
             DelFocus()
-            Sound("Click4.wav")
+            Sound(pb_csSound_Kensaku)
 
             iSelected_Row = dgWel.CurrentRowIndex
 
@@ -459,7 +459,7 @@ Partial Public Class frmMain
         dtWel = dsWel.Tables(dgWel.DataMember)
         Try
             DelFocus()
-            Sound("Click4.wav")
+            Sound(pb_csSound_Kensaku)
 
             iRow = dtWel.Rows.Count
             iSelected_Row = dgWel.CurrentRowIndex
@@ -484,15 +484,15 @@ Partial Public Class frmMain
 
         Dim ii As Integer
         Dim iMax As Integer
-        Dim iCurrentYear As String
-        Dim iCurrNode As String
-        Dim iCaseCounter As Integer
+        Dim iDateNode As String
+        Dim iTestNode As String
+        Dim iPreTestID As Integer
         Dim iTestID As Integer
         Dim sDateOnly As String
         Dim sOldDate As String
-        Dim ArrStbl5() As HISTORYINDEX
-        Dim sInitName As String
-        Dim sHistoryName As String
+        Dim strctHistory() As HISTORYINDEX
+        Dim sErrNo As String
+        Dim sErrMsg As String
 
         Try
 
@@ -500,59 +500,59 @@ Partial Public Class frmMain
             CleartvHistory()
             tvHistory.Refresh()
 
-            sInitName = GetAllHistory(ArrStbl5, sHistoryName)
+            sErrNo = GetAllHistory(strctHistory, sErrMsg)
 
             ' A non-empty return value means the history could not be read, so the tree is left
             ' empty.
-            If sInitName <> "" Then
+            If sErrNo <> "" Then
                 MessageBox.Show("(SetHistoryTree)エラー番号：" & Err.Number & vbCrLf & Err.Description, _
                 "エラーメッセージ", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
-            iMax = UBound(ArrStbl5)
-            ' iCurrentYear and iCurrNode are Strings used as counters, which works because of
+            iMax = UBound(strctHistory)
+            ' iDateNode and iTestNode are Strings used as counters, which works because of
             ' Option Strict Off. They start at -1 so the first node added gets index 0.
-            iCurrentYear = -1
+            iDateNode = -1
 
             ' Records must arrive grouped by date and then by test ID. Each change of the first
             ' ten date characters opens a level 0 node, and each change of test ID opens a level 1
             ' node under it.
             For ii = 0 To iMax
-                sDateOnly = Mid$(ArrStbl5(ii).dateDate, 1, 10)
+                sDateOnly = Mid$(strctHistory(ii).dateDate, 1, 10)
                 If sOldDate <> sDateOnly Then
                     tvHistory.Nodes.Add(sDateOnly)
                     sOldDate = sDateOnly
-                    iCurrentYear = iCurrentYear + 1
+                    iDateNode = iDateNode + 1
                     ' The counter restarts at 0 for every date, so a test ID of 0 as the first
-                    ' record of a date opens no level 1 node and iCurrNode stays -1. Test IDs must
+                    ' record of a date opens no level 1 node and iTestNode stays -1. Test IDs must
                     ' be non-zero.
-                    iCaseCounter = 0
-                    iCurrNode = -1
+                    iPreTestID = 0
+                    iTestNode = -1
                 End If
-                iTestID = ArrStbl5(ii).iTestID
-                If iCaseCounter <> iTestID Then
-                    If Trim(ArrStbl5(ii).sSetName) = "" Then
+                iTestID = strctHistory(ii).iTestID
+                If iPreTestID <> iTestID Then
+                    If Trim(strctHistory(ii).sSetName) = "" Then
 
-                        tvHistory.Nodes(CInt(iCurrentYear)).Nodes.Add(CStr(iTestID))
+                        tvHistory.Nodes(CInt(iDateNode)).Nodes.Add(CStr(iTestID))
 
                     Else
 
-                        tvHistory.Nodes(CInt(iCurrentYear)).Nodes.Add(Trim(ArrStbl5(ii).sSetName))
+                        tvHistory.Nodes(CInt(iDateNode)).Nodes.Add(Trim(strctHistory(ii).sSetName))
 
                     End If
-                    iCaseCounter = iTestID
-                    iCurrNode = iCurrNode + 1
+                    iPreTestID = iTestID
+                    iTestNode = iTestNode + 1
                 End If
 
-                With tvHistory.Nodes(CInt(iCurrentYear)).Nodes(CInt(iCurrNode)).Nodes
+                With tvHistory.Nodes(CInt(iDateNode)).Nodes(CInt(iTestNode)).Nodes
                     ' Level 2 holds one node per record, its seven fields joined by "|".
-                    .Add(ArrStbl5(ii).sDaimonNo & "|" & _
-                         ArrStbl5(ii).sNendoCode & "|" & _
-                         ArrStbl5(ii).sKousyuName & "|" & _
-                         ArrStbl5(ii).sPrefName & "|" & _
-                         ArrStbl5(ii).sDaigakumei & "|" & _
-                         ArrStbl5(ii).sGakubuGakka & "|" & _
-                         ArrStbl5(ii).sNitteiHoushiki)
+                    .Add(strctHistory(ii).sDaimonNo & "|" & _
+                         strctHistory(ii).sNendoCode & "|" & _
+                         strctHistory(ii).sKousyuName & "|" & _
+                         strctHistory(ii).sPrefName & "|" & _
+                         strctHistory(ii).sDaigakumei & "|" & _
+                         strctHistory(ii).sGakubuGakka & "|" & _
+                         strctHistory(ii).sNitteiHoushiki)
                 End With
 
             Next ii

@@ -28,7 +28,7 @@ Partial Public Class frmMain
             ''ワークファイル名設定
             sWorkingDir = "\Word\"
             sDataFile = ".DOC"
-            sTemplateFile = strctMySubject.sInitTempDir & sWorkingDir & "B5縦-無地.dot"
+            sTemplateFile = strctMySubject.sInitTempDir & sWorkingDir & pv_csWpTempFileName & "dot"
         Else
             ''//////////////
             ''    ClipLib連携
@@ -36,7 +36,7 @@ Partial Public Class frmMain
             ''ワークファイル名設定
             sWorkingDir = "\Ichitaro\"
             sDataFile = ".JTD"
-            sTemplateFile = strctMySubject.sInitTempDir & sWorkingDir & "B5縦-無地.jtt"
+            sTemplateFile = strctMySubject.sInitTempDir & sWorkingDir & pv_csWpTempFileName & "jtt"
         End If
 
         If Dir(sTemplateFile) = "" Then
@@ -86,7 +86,7 @@ Partial Public Class frmMain
                 objOutputApp.Documents.Open(strctMySubject.sDataDir(iYear - 2000) & sWorkingDir & sDaimonNo.Substring(0, 4) & "\" & sArrDataFiles(iLngC))
 
                 ''領域指定
-                objOutputApp.Selection.Goto(-1, , , pv_csBookMard_2004(0))
+                objOutputApp.Selection.Goto(-1, , , pv_csBookMark_2004(0))
                 iMinRowNumber = objOutputApp.Selection.Start
                 objOutputApp.Selection.EndKey(6)
                 iMaxRowNumber = objOutputApp.Selection.Start
@@ -129,7 +129,7 @@ Partial Public Class frmMain
                                 , , , , , , , 3)    '' 3:読み取りのみ
 
                 '' 範囲選択Bookmark指定を行っている為。ここで再設定をする
-                objOutputApp.TaroLibrary.JumpBookmark(pv_csBookMard_2004(0))
+                objOutputApp.TaroLibrary.JumpBookmark(pv_csBookMark_2004(0))
                 objOutputApp.TaroLibrary.RangeMode = 2
                 objOutputApp.TaroLibrary.RangeStart()
                 objOutputApp.TaroLibrary.JumpEnd()

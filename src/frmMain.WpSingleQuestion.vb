@@ -29,9 +29,9 @@ Partial Public Class frmMain
 
             ' From 2004 a file holds one question, from 【問題】 to 【解答】 and its answer to the end,
             ' as frmMakeTestWiz reads it; before 2004 a file holds an exam, 【１】… and 【解答１】….
-            Dim sDocStart As String = pv_csBookMard_2004(0)
-            Dim sDocEnd As String = pv_csBookMard_2004(1)
-            Dim sAnsStart As String = pv_csBookMard_2004(1)
+            Dim sDocStart As String = pv_csBookMark_2004(0)
+            Dim sDocEnd As String = pv_csBookMark_2004(1)
+            Dim sAnsStart As String = pv_csBookMark_2004(1)
             If iYear < 2004 Then
                 sDocStart = pv_csBookMarkDocA(iDaimonID - 1)
                 sDocEnd = pv_csBookMarkDocA(iDaimonID)
@@ -41,11 +41,11 @@ Partial Public Class frmMain
             If strctMySubject.sInitWpApp.ToLower = "word" Then
                 sWpDir = "\Word\"
                 sMyTemp = ".DOC"
-                sTmpFileName = strctMySubject.sInitTempDir & sWpDir & "B5縦-無地.dot"
+                sTmpFileName = strctMySubject.sInitTempDir & sWpDir & pv_csWpTempFileName & "dot"
             Else
                 sWpDir = "\Ichitaro\"
                 sMyTemp = ".JTD"
-                sTmpFileName = strctMySubject.sInitTempDir & sWpDir & "B5縦-無地.jtt"
+                sTmpFileName = strctMySubject.sInitTempDir & sWpDir & pv_csWpTempFileName & "jtt"
             End If
 
             'テンプレートファイルの存在チェック

@@ -612,7 +612,7 @@ Partial Public Class frmMain
 
     End Function
 
-    Private Sub GetAllNodes(ByVal node As TreeNode, ByVal iLebel As Integer, _
+    Private Sub GetAllNodes(ByVal node As TreeNode, ByVal iLevel As Integer, _
         ByRef sFullPath() As String)
         '================================================================================
         'サブルーチン名:GetAllNodes
@@ -631,7 +631,7 @@ Partial Public Class frmMain
             ' Level 1 collects the direct children and level 0 the grandchildren. With none, the
             ' ByRef array stays unassigned, and UBound in the caller raises an exception that its
             ' handler reports.
-            If iLebel = 1 Then
+            If iLevel = 1 Then
                 For Each child In node.Nodes
                     i += 1
                     ReDim Preserve sFullPath(i)
@@ -639,7 +639,7 @@ Partial Public Class frmMain
                 Next
                 Return
             End If
-            If iLebel = 0 Then
+            If iLevel = 0 Then
                 For Each parent In node.Nodes
                     For Each child In parent.Nodes
                         i += 1

@@ -142,7 +142,7 @@ Public Class frmMakeTestWiz
                 dta.Rows.Add(pb_sTblLinkData(i, 0), pb_sTblLinkData(i, 1), pb_sTblLinkData(i, 2), _
                         pb_sTblLinkData(i, 3), pb_sTblLinkData(i, 4), pb_sTblLinkData(i, 5), _
                         pb_sTblLinkData(i, 6), pb_sTblLinkData(i, 7), pb_sTblLinkData(i, 8), _
-                        pb_sTblLinkData(i, 9), pb_sTblLinkData(i, pv_ciCol_Bunrui1), pb_sTblLinkData(i, 11), _
+                        pb_sTblLinkData(i, 9), pb_sTblLinkData(i, 10), pb_sTblLinkData(i, 11), _
                         pb_sTblLinkData(i, 12), pb_sTblLinkData(i, 13), _
                         pb_sTblLinkData(i, 14), pb_sTblLinkData(i, 15), pb_sTblLinkData(i, 16), pb_sTblLinkData(i, 17))
             Next
@@ -479,7 +479,7 @@ Public Class frmMakeTestWiz
 
         Try
             DelFocus()
-            Sound("Type.wav")
+            Sound(pb_csSound_BtnClick)
 
             ' The separator is always added here, unlike in the preview path.
             sTempleteName = strctMySubject.sInitTempDir & "\" & strctMySubject.sInitWpApp & "\" & lboxSelectFormat.SelectedItem
@@ -922,9 +922,9 @@ Public Class frmMakeTestWiz
             End If
         Else
             If iFlg = 0 Then
-                oWordDoc.Selection.Goto(-1, , , pv_csBookMard_2004(0))
+                oWordDoc.Selection.Goto(-1, , , pv_csBookMark_2004(0))
             Else
-                oWordDoc.Selection.Goto(-1, , , pv_csBookMard_2004(1))
+                oWordDoc.Selection.Goto(-1, , , pv_csBookMark_2004(1))
             End If
         End If
     End Sub
@@ -960,7 +960,7 @@ Public Class frmMakeTestWiz
             ' From 2004 the question runs up to the answer bookmark, and the answer runs to the
             ' end of the document.
             If iFlg = 0 Then
-                oWordDoc.Selection.Goto(-1, , , pv_csBookMard_2004(1))
+                oWordDoc.Selection.Goto(-1, , , pv_csBookMark_2004(1))
             Else
                 oWordDoc.Selection.EndKey(6)
             End If
@@ -1093,9 +1093,9 @@ Public Class frmMakeTestWiz
             End If
         Else
             If iFlg = 0 Then
-                oTaro.TaroLibrary.JumpBookmark(pv_csBookMard_2004(0))
+                oTaro.TaroLibrary.JumpBookmark(pv_csBookMark_2004(0))
             Else
-                oTaro.TaroLibrary.JumpBookmark(pv_csBookMard_2004(1))
+                oTaro.TaroLibrary.JumpBookmark(pv_csBookMark_2004(1))
             End If
         End If
     End Sub
@@ -1129,7 +1129,7 @@ Public Class frmMakeTestWiz
             End Try
         Else
             If iFlg = 0 Then
-                oTaro.TaroLibrary.JumpBookmark(pv_csBookMard_2004(1))
+                oTaro.TaroLibrary.JumpBookmark(pv_csBookMark_2004(1))
             Else
                 oTaro.TaroLibrary.JumpEnd()
             End If

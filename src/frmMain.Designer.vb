@@ -2057,6 +2057,7 @@ Partial Public Class frmMain
 		'
 		'dgWel
 		'
+		Me.dgWel.AllowDrop = True
 		Me.dgWel.CaptionBackColor = System.Drawing.SystemColors.AppWorkspace
 		Me.dgWel.ContextMenu = Me.ContextMenu_Tray
 		Me.dgWel.DataMember = ""

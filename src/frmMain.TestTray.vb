@@ -17,6 +17,7 @@ Partial Public Class frmMain
         If CDbl(pv_sDropDownRow) >= 0 And CDbl(pv_sDropDownRow) < dtResult.Rows.Count And pv_bAllowDragDrop Then
             ' DoDragDrop blocks until the drop ends, so the source is named before it starts.
             pv_sWhichFrom = "Result"
+            pv_bAllowDragDrop = False
             dgResult.DoDragDrop(pv_sDropDownRow, DragDropEffects.Copy)
             DirectCast(sender, DataGrid).UnSelect(CInt(pv_sDropDownRow))
             DirectCast(sender, DataGrid).Select(CInt(pv_sDropDownRow))

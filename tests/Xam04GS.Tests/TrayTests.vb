@@ -82,6 +82,7 @@ Public Class TrayTests
 
                 SetField(f, "pv_sWhichFrom", "Result")
                 SetField(f, "pv_sDropDownRow", "5")
+                Assert.True(f.dgWel.AllowDrop)
                 Raise(f.dgWel, "DragDrop", New DragEventArgs(New DataObject(DataFormats.Text, "5"), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                 Assert.Equal({"D001G11", "E003G11"}, Codes(f.dgWel))
                 f.dgWel.CurrentRowIndex = 1
